@@ -320,7 +320,7 @@ Partial Public Class frmMain
         If gbOthers_Display(12) = True Then
             Me.BeginInvoke(New DelegateForEnableControl(AddressOf DelegateFunctionForEnableControl), New Object() {lblEstdSOC, True})
             Me.BeginInvoke(New DelegateForEnableControl(AddressOf DelegateFunctionForEnableControl), New Object() {tbEstdSOC, True})
-            Me.BeginInvoke(New DelegateForTextToControl(AddressOf DelegateFunctionForTextToControl), New Object() {tbEstdSOC, Format(CSng(gsParam(22)) / 10, "0.0")})
+            Me.BeginInvoke(New DelegateForTextToControl(AddressOf DelegateFunctionForTextToControl), New Object() {tbEstdSOC, Format(CSng(gsParam(21)) / 10, "0.0")})
             gdblOthers(12) = CInt(gsParam(21))
         Else
             Me.BeginInvoke(New DelegateForEnableControl(AddressOf DelegateFunctionForEnableControl), New Object() {lblEstdSOC, False})

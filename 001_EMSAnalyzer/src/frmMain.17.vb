@@ -83,10 +83,10 @@ Partial Public Class frmMain
 
             gsEMSSerNumToBe = Trim(VehicleInformation_Complete(tbEMSSerialNumber.Text, "String"))
 
-            If dtpDate_Controller.Text = "Out Of Range" Then
+            If dtpDate_EMS.Text = "Out Of Range" Then
                 VehicleInformationString = VehicleInformationString & "65535" & ":"
             Else
-                VehicleInformationString = VehicleInformationString & VehicleInformation_Complete(dtpDate_Controller.Value, "Date")
+                VehicleInformationString = VehicleInformationString & VehicleInformation_Complete(dtpDate_EMS.Value, "Date")
             End If
             If (tbSWVersion_EMS.Text = "") Then
                 MsgBox("Value should not be empty")
@@ -194,7 +194,7 @@ Partial Public Class frmMain
             End If
             VehicleInformationString = VehicleInformationString & VehicleInformation_Complete(tbKms_BatteryPack3.Text, "Number")
 
-            VehicleInformationString = VehicleInformationString & VehicleInformation_Complete(tbBatteryPack3SerialNumber.Text, "String")
+            VehicleInformationString = VehicleInformationString & VehicleInformation_Complete(tbBatteryPack4SerialNumber.Text, "String")
 
             If dtpDate_BatteryPack4.Text = "Out Of Range" Then
                 VehicleInformationString = VehicleInformationString & "65535" & ":"

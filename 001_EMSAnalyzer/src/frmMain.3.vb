@@ -18,6 +18,7 @@ Partial Public Class frmMain
         tsMain_spEmsConnected()
         msMain_tsMain_spEMSConnected()
         Monitor_spEmsConnected()
+        Calibration_Load()
         ssMain_spEmsConnected()
     End Sub
 
