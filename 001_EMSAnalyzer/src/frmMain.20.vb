@@ -55,15 +55,15 @@ Partial Public Class frmMain
             StrFileStream.Close()
 
             If s.Length > 0 Then
-                If Mid(s, 1, 4) = "ZALBETOR" Then
+                If Mid(s, 1, 8) = "ZALBETOR" Then
                     'New Style Header
                     gbAnalysis_Live = True
-                    ' Header fields start at character 5 and have fixed widths: version 2, car
+                    ' Header fields start at character 9 and have fixed widths: version 2, car
                     ' number 12, car type 1, battery 1, EMS version 5, two capacities of 3 each,
-                    ' distance unit 1, odometer 10, username 20, data type 1, cycle 5, month, day
-                    ' and year 1 each, and checksum 3. If the first line is shorter than 74
+                    ' distance unit 1, odometer 10, username 20, data type 1, cycle 5, day, month
+                    ' and year 1 each, and checksum 3. If the first line is shorter than 78
                     ' characters, Asc fails on an empty Mid result and the Catch handles it.
-                    iIndx = 5
+                    iIndx = 9
                     ' Every header byte is stored as its value plus 127. The version is two such
                     ' bytes joined with a dot, so codes 129 and 131 give "2.4".
                     sRDTVer_Analysis = Asc(Mid(s, iIndx, 1)) - 127 & "." & Asc(Mid(s, iIndx + 1, 1)) - 127
@@ -162,19 +162,19 @@ Partial Public Class frmMain
                     sCycle_Analysis = CInt(sCycle_Analysis)
                     iIndx = iIndx + 5
 
+                    'Get Day
+                    sDay_Analysis = Asc(Mid(s, iIndx, 1)) - 127
+                    Do While Len(sDay_Analysis) < 2
+                        sDay_Analysis = "0" & sDay_Analysis
+                    Loop
+                    iIndx = iIndx + 1
+
                     'Get Month
                     sMonth_Analysis = Asc(Mid(s, iIndx, 1)) - 127
                     ' Pads to two digits, so month 3 becomes "03". Day and year are padded the
                     ' same way.
                     Do While Len(sMonth_Analysis) < 2
                         sMonth_Analysis = "0" & sMonth_Analysis
-                    Loop
-                    iIndx = iIndx + 1
-
-                    'Get Day
-                    sDay_Analysis = Asc(Mid(s, iIndx, 1)) - 127
-                    Do While Len(sDay_Analysis) < 2
-                        sDay_Analysis = "0" & sDay_Analysis
                     Loop
                     iIndx = iIndx + 1
 
