@@ -213,7 +213,9 @@ Module ModgVarDec
     Delegate Sub DelegateForTextToControl(ByVal ctlTemp As Control, ByVal sTemp As String)
     Public Sub DelegateFunctionForTextToControl(ByVal ctlTemp As Control, _
                                                 ByVal sTemp As String)
-        ctlTemp.Text = sTemp
+        ' A date picker is given the date itself, which Mono's picker would otherwise parse in its
+        ' custom format only, not in the culture the date text was written in.
+        If TypeOf ctlTemp Is DateTimePicker Then CType(ctlTemp, DateTimePicker).Value = CDate(sTemp) Else ctlTemp.Text = sTemp
     End Sub
 
     Delegate Sub DelegateForForeColorToControl(ByVal MyControl As System.Windows.Forms.Control, ByVal cColor As System.Drawing.Color)

@@ -166,10 +166,10 @@ static class Program
             if (equalize) equalize = false; else period++;
             mode = modes[period % modes.Length];
             if (mode == "cc") cycle++;
+            modeStart = DateTime.Now;
             int f = faults[period % faults.Length];
             if (f != 0 && f != fault) errors.Add(cycle + ":" + mode + ":" + Secs() + ":" + f + ":");
             fault = f;
-            modeStart = DateTime.Now;
             ah = kwh = 0;
             socStart = soc;
         }
