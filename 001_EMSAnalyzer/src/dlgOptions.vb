@@ -15,13 +15,13 @@ Public Class dlgOptions
    Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
 
       If Trim(tbeoclimit.Text) = "" Or Not IsNumeric(Trim(tbeoclimit.Text)) Then
-         MsgBox("SOC limit in eoc for TheoCap should be numeric")
+         MsgBox("Enter a numeric SOC limit in eoc for TheoCap!")
          Me.BeginInvoke(New DelegateForFocusOnControl(AddressOf DelegateFunctionForFocusOnControl), New Object() {tbeoclimit})
          Exit Sub
       End If
 
       If Trim(tbeodlimit.Text) = "" Or Not IsNumeric(Trim(tbeodlimit.Text)) Then
-         MsgBox("SOC limit in eod for TheoCap should be numeric")
+         MsgBox("Enter a numeric SOC limit in eod for TheoCap!")
          Me.BeginInvoke(New DelegateForFocusOnControl(AddressOf DelegateFunctionForFocusOnControl), New Object() {tbeodlimit})
          Exit Sub
       End If
