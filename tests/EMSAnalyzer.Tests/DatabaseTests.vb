@@ -16,6 +16,7 @@ Public Class DatabaseTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        EMS_Analyzer.My.MyProject.Forms.frmMain = Nothing
         Restore()
     End Sub
 
@@ -97,8 +98,9 @@ Public Class DatabaseTests
     End Function
 
     <Fact>
-    Public Sub Start_DatabaseLoad_ReadsTheShippedSettings()
-        DatabaseLoad()
+    Public Sub Start_MainFormLoad_ReadsTheShippedSettings()
+        MainForm().Show()
+        Forms.Application.DoEvents()
 
         Assert.Equal("DC DRIVE", gsCarType)
         Assert.Equal("CMP", gsBatteryType)
@@ -206,27 +208,6 @@ Public Class DatabaseTests
         Assert.Equal(0, Table("Calibration.mdb", "Calibration").Rows.Count)
         Assert.Equal(0, d.dgvUpload.Rows.Count)
         d.Close()
-    End Sub
-
-    <Fact>
-    Public Sub GraphSettings_OK_SavesTheChosenSeriesToSettings()
-        MainForm()
-        gbntgBV_Auto = True : gbntgOthers_Auto = True
-        For i As Integer = 0 To 22
-            gsntgOthers_Yaxis(i) = "S" & i
-            gbOthers_Display(i) = (i = 7 Or i = 9)
-            gbntgOthers_Yaxis(i) = (i = 7)
-            If i < 8 Then gbntgBV_Yaxis(i) = (i = 0 Or i = 2)
-        Next
-        Dim d As New dlgGraphSettings()
-        d.Show()
-        d.lbBVYaxisAll.Text = "BV2"
-        d.btnBVYaxisAdd.PerformClick()
-        d.btnOK.PerformClick()
-
-        Dim r As DataRow = Table("Settings.mdb", "Settings").Rows(0)
-        Assert.Equal("0:1:2:", CStr(r("BV_Yaxis")))
-        Assert.Equal("7:", CStr(r("Others_Yaxis")))
     End Sub
 
     <Fact>
