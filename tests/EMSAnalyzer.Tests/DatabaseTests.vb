@@ -99,8 +99,10 @@ Public Class DatabaseTests
 
     <Fact>
     Public Sub Start_MainFormLoad_ReadsTheShippedSettings()
-        MainForm().Show()
-        Forms.Application.DoEvents()
+        gsCarType = "" : gsBatteryType = "" : giBaudRate = 0
+        Array.Clear(gbntgBV_Yaxis, 0, gbntgBV_Yaxis.Length)
+
+        Assert.Equal(0, Drive(Sub() MainForm().Show()))
 
         Assert.Equal("DC DRIVE", gsCarType)
         Assert.Equal("CMP", gsBatteryType)
@@ -178,7 +180,7 @@ Public Class DatabaseTests
     Public Sub ClearSelected_DeletesTheFirstRowMatchingAllFiveSharedFields()
         MainForm()
         Dim sKey As String() = {"R1", "01/02/2024 10:00:00", "DC DRIVE", "CMP"}
-        AddRows("Vehicle Information.mdb", "VehicleInformation", sKey.Concat({"1.84", "X"}).ToArray(), sKey.Concat({"1.67", "Y"}).ToArray(), sKey.Concat({"1.84", "Z"}).ToArray())
+        AddRows("Vehicle Information.mdb", "VehicleInformation", sKey.Concat({"1.67", "Y"}).ToArray(), sKey.Concat({"1.84", "X"}).ToArray(), sKey.Concat({"1.84", "Z"}).ToArray())
         gbUploadVehicleInformation = True
         Dim d As New dlgUpload()
         d.Show()
@@ -187,7 +189,8 @@ Public Class DatabaseTests
         Drive(AddressOf d.btnClearSelected.PerformClick, Password("engineer"))
         d.Close()
 
-        ' Row "Z" is chosen, but "X" shows the same five fields and comes first; "Y" differs in EMSVer.
+        ' Row "Z" is chosen: "Y" before it differs in EMSVer alone and stays; "X" shows the same five
+        ' fields as "Z" and comes first, so it is the one deleted.
         Dim t As DataTable = Table("Vehicle Information.mdb", "VehicleInformation")
         Assert.Equal({"Y", "Z"}, t.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("Veh1"))))
     End Sub
