@@ -31,6 +31,8 @@ Namespace ADODB
         Public Property ConnectionString As String = ""
         Private sFile As String
         Private oData As DataSet
+        ' The program's serial worker and its forms reach the same file at once.
+        Private Shared ReadOnly oGate As New Object()
 
         Public Sub Open()
             Dim m As Match = Regex.Match(ConnectionString, "(?:^|;)\s*Data Source\s*=\s*([^;]*)", RegexOptions.IgnoreCase)
@@ -40,7 +42,9 @@ Namespace ADODB
             If Not File.Exists(sFile) Then Throw Failure("Could not find file '" & sFile & "'.", &H80004005)
             Dim ds As New DataSet()
             Try
-                ds.ReadXml(sFile, XmlReadMode.ReadSchema)
+                SyncLock oGate
+                    ds.ReadXml(sFile, XmlReadMode.ReadSchema)
+                End SyncLock
             Catch ex As System.Xml.XmlException
                 Throw Failure("Unrecognized database format '" & sFile & "'.", &H80004005)
             End Try
@@ -54,7 +58,7 @@ Namespace ADODB
         Public Sub Execute(ByVal CommandText As String)
             Dim t As DataTable = Table(CommandText, "DELETE\s+(?:\*\s+)?FROM")
             t.Clear()
-            Save()
+            Save(t)
         End Sub
 
         ''' <summary>The table that a statement of the given form names.</summary>
@@ -67,9 +71,16 @@ Namespace ADODB
             Return oData.Tables(sName)
         End Function
 
-        Friend Sub Save()
-            oData.AcceptChanges()
-            oData.WriteXml(sFile, XmlWriteMode.WriteSchema)
+        ''' <summary>Writes one table back into the file as it now stands, leaving the file's other tables as they are.</summary>
+        Friend Sub Save(ByVal t As DataTable)
+            t.AcceptChanges()
+            SyncLock oGate
+                Dim ds As New DataSet()
+                ds.ReadXml(sFile, XmlReadMode.ReadSchema)
+                ds.Tables(t.TableName).Clear()
+                ds.Tables(t.TableName).Merge(t)
+                ds.WriteXml(sFile, XmlWriteMode.WriteSchema)
+            End SyncLock
         End Sub
 
         Friend Shared Function Failure(ByVal sMessage As String, ByVal iHResult As Integer) As COMException
@@ -132,14 +143,14 @@ Namespace ADODB
                 iPos = lRows.Count - 1
                 oNewRow = Nothing
             End If
-            oConnection.Save()
+            oConnection.Save(oTable)
         End Sub
 
         Public Sub Delete(ByVal AffectRecords As AffectEnum)
             CurrentRow().Delete()
             lRows.RemoveAt(iPos)
             bDeleted = True
-            oConnection.Save()
+            oConnection.Save(oTable)
         End Sub
 
         Public Sub Close()
