@@ -2,8 +2,9 @@
 ' (Jet) databases; neither ADODB nor the Jet provider exists on this machine. Only the members the
 ' program calls are here. The file that the connection string's Data Source names holds the tables
 ' as an XML DataSet with its schema (System.Data): Connection.Open reads it, and Update, Delete and
-' Execute write the table they changed back into it. The statements understood are "SELECT * FROM t" and "DELETE [*] FROM t";
-' an unknown statement, table or column fails with ADO's message, as a COMException.
+' Execute write the table they changed back into it. The statements understood are
+' "SELECT * FROM t" and "DELETE [*] FROM t"; an unknown statement, table or column fails with ADO's
+' message, as a COMException.
 Option Strict On
 Imports System.IO
 Imports System.Runtime.InteropServices
