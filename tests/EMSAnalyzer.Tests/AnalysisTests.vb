@@ -16,15 +16,15 @@ Public Class AnalysisTests
     Private ReadOnly Output As New StringWriter()
     Private ReadOnly OldOut As TextWriter = Console.Out
     Private ReadOnly Messages As New List(Of String)
-    Private ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "AnalysisTests")
+    Private ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "AnalysisTests-" & System.Diagnostics.Process.GetCurrentProcess().Id)
     Private Answerer As System.Windows.Forms.Timer
-    Private ReadOnly Copied As New List(Of String)
 
     Public Sub New()
-        ' The program opens its files beside the exe; under the test host that is the host's folder.
+        ' The program opens its files beside the exe; under the test host that is the host's folder,
+        ' which other test runs share, so the copies stay.
         For Each sName In {"Settings.mdb", "Faults.xls", "EMS Macro.xla"}
             Dim sTo As String = Path.Combine(Application.StartupPath, sName)
-            If Not File.Exists(sTo) Then File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, sName), sTo) : Copied.Add(sTo)
+            If Not File.Exists(sTo) Then File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, sName), sTo)
         Next
         Directory.CreateDirectory(Dir)
         Console.SetOut(Output)
@@ -37,9 +37,6 @@ Public Class AnalysisTests
         If Answerer IsNot Nothing Then Answerer.Dispose()
         Console.SetOut(OldOut)
         EMS_Analyzer.My.MyProject.Forms.frmMain = Nothing
-        For Each sFile In Copied
-            File.Delete(sFile)
-        Next
     End Sub
 
     ' Answers the modal windows the program opens, in order: each action gets the next one shown.
