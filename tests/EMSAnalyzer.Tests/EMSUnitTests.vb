@@ -295,6 +295,23 @@ Public Class EMSUnitRuleTests
     End Sub
 
     <Fact>
+    Public Sub ConnectDialog_RefusesMissingPortCarTypeAndBatteryType()
+        Dim d As New dlgConnect()
+        d.Show()
+        d.cbPortName.SelectedIndex = -1
+        d.btnOK.PerformClick()
+        d.cbPortName.SelectedIndex = 0
+        d.cbCarType.SelectedIndex = -1
+        d.btnOK.PerformClick()
+        d.cbCarType.SelectedIndex = 0
+        d.cbBatteryType.SelectedIndex = -1
+        d.btnOK.PerformClick()
+        d.Dispose()
+        Assert.Equal({"Invalid Serial Port!", "Invalid Car Type!", "Invalid Battery Type!"}, u.Messages.ToArray())
+        Assert.False(gbConnect)
+    End Sub
+
+    <Fact>
     Public Sub WrongPassword_Refused()
         u.Password = Nothing
         Try
