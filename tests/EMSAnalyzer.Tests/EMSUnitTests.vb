@@ -140,6 +140,7 @@ Public Class EMSUnitJobTests
         Dim t As String = f.tbTime.Text
         Assert.True(EMSUnitFixture.Pump(3000, Function() f.tbTime.Text <> t AndAlso f.tbBV8.Text <> ""))
         Assert.True(CDbl(f.tbSOC.Text) > 0 AndAlso CDbl(f.tbVpack.Text) > 80)
+        Assert.True(f.ntgBV.get_ElementYValue(0, 7) > 10 AndAlso f.ntgOthers.get_ElementYValue(0, 2) > 80)
         Dim lamp As Label = If(f.tbState.Text = "im", f.lblIdle, If(f.tbState.Text = "dd", f.lblDrive, f.lblCharge))
         Assert.True(EMSUnitFixture.Pump(2500, Function() lamp.ForeColor = Drawing.Color.Lime))
         Assert.StartsWith("FAULTS (Fault Code:", f.gbFaults.Text)
