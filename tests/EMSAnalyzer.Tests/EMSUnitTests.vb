@@ -102,6 +102,10 @@ Public Class EMSUnitFixture
         tmr.Stop()
         Form.Disconnect()
         Pump(200)
+        ' The form never disposes its components, so its timers would go on ticking.
+        For Each t As Timer In {Form.tmrMode, Form.tmrTimeOut, Form.tmrStatus}
+            t.Stop()
+        Next
         Form.Dispose()
         Unit.Kill()
         IO.File.Delete(Link)
