@@ -370,6 +370,9 @@ Public Class EMSUnitRuleTests
 
     <Fact>
     Public Sub DriveFrame_ShowsEstdSocFromField21()
+        ' No frame from the unit may come between the one fed here and the check.
+        f.Disconnect()
+        EMSUnitFixture.Pump(200)
         f.Functions_Disable()
         gbMonitor = True : gbCommand = False : gbReset = True : gbDownload_Monitor = False : gsCarType = "DC DRIVE"
         Try
