@@ -98,11 +98,20 @@ Public Class DatabaseTests
     End Function
 
     <Fact>
-    Public Sub Start_MainFormLoad_ReadsTheShippedSettings()
+    Public Sub Start_MainFormLoad_ReadsTheShippedSettings_EndsDisconnected()
         gsCarType = "" : gsBatteryType = "" : giBaudRate = 0
         Array.Clear(gbntgBV_Yaxis, 0, gbntgBV_Yaxis.Length)
 
-        Assert.Equal(0, Drive(Sub() MainForm().Show()))
+        ' The program's own start: My.Application makes frmMain its main form.
+        Dim app As New EMS_Analyzer.My.MyApplication()
+        GetType(EMS_Analyzer.My.MyApplication).GetMethod("OnCreateMainForm", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(app, Nothing)
+        Dim f As Forms.Form = CType(GetType(Microsoft.VisualBasic.ApplicationServices.WindowsFormsApplicationBase).GetProperty("MainForm", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(app), Forms.Form)
+        Assert.Same(MainForm(), f)
+
+        Assert.Equal(0, Drive(Sub() f.Show()))
+        Forms.Application.DoEvents()
+
+        Assert.Equal("No Communication!", MainForm().tsslCommunication.Text)
 
         Assert.Equal("DC DRIVE", gsCarType)
         Assert.Equal("CMP", gsBatteryType)
