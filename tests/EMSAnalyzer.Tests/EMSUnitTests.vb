@@ -370,9 +370,11 @@ Public Class EMSUnitRuleTests
 
     <Fact>
     Public Sub DriveFrame_ShowsEstdSocFromField21()
-        ' No frame from the unit may come between the one fed here and the check.
+        ' No frame from the unit may come between the one fed here and the check, and the receive
+        ' buffer starts empty, as after any line the form has read.
         f.Disconnect()
         EMSUnitFixture.Pump(200)
+        gsEMS = ""
         f.Functions_Disable()
         gbMonitor = True : gbCommand = False : gbReset = True : gbDownload_Monitor = False : gsCarType = "DC DRIVE"
         Try
