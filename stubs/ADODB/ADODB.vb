@@ -39,7 +39,6 @@ Namespace ADODB
             Dim m As Match = Regex.Match(ConnectionString, "(?:^|;)\s*Data Source\s*=\s*([^;]*)", RegexOptions.IgnoreCase)
             If Not m.Success Then Throw Failure("Data source name not found and no default driver specified", &H80004005)
             sFile = m.Groups(1).Value.Trim()
-            If Path.DirectorySeparatorChar = "/"c Then sFile = sFile.Replace("\"c, "/"c)
             If Not File.Exists(sFile) Then Throw Failure("Could not find file '" & sFile & "'.", &H80004005)
             Dim ds As New DataSet()
             Try

@@ -83,8 +83,6 @@ Namespace Microsoft.Office.Interop.Excel
 
         Public Function Open(Filename As String, Optional UpdateLinks As Object = Nothing, Optional [ReadOnly] As Object = Nothing,
                              Optional Format As Object = Nothing, Optional Password As Object = Nothing) As Workbook
-            ' The program writes its paths with backslashes.
-            If Path.DirectorySeparatorChar = "/"c Then Filename = Filename.Replace("\"c, "/"c)
             If Not File.Exists(Filename) Then Throw New COMException("'" & Filename & "' could not be found.")
             Dim wb As New Workbook(Me, Filename, TryCast(Password, String))
             mBooks.Add(wb)
