@@ -20,12 +20,7 @@ Public Class AnalysisTests
     Private Answerer As System.Windows.Forms.Timer
 
     Public Sub New()
-        ' The program opens its files beside the exe; under the test host that is the host's folder,
-        ' which other test runs share, so the copies stay.
-        For Each sName In {"Settings.mdb", "Faults.xls", "EMS Macro.xla"}
-            Dim sTo As String = Path.Combine(Application.StartupPath, sName)
-            If Not File.Exists(sTo) Then File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, sName), sTo)
-        Next
+        PlaceShippedFiles()
         Directory.CreateDirectory(Dir)
         Console.SetOut(Output)
         f = EMS_Analyzer.My.MyProject.Forms.frmMain

@@ -9,13 +9,10 @@ Imports EMS_Analyzer
 Public Class ChartTests
     Implements IDisposable
 
-    Private ReadOnly sDb As String = IO.Path.Combine(Application.StartupPath, "Settings.mdb")
-    Private ReadOnly prior As Byte()
     Private ReadOnly f As frmMain
 
     Public Sub New()
-        prior = If(IO.File.Exists(sDb), IO.File.ReadAllBytes(sDb), Nothing)
-        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Settings.mdb"), sDb, True)
+        PlaceShippedFiles()
         f = Global.EMS_Analyzer.My.MyProject.Forms.frmMain
         f.Show()
         Application.DoEvents()
@@ -24,7 +21,6 @@ Public Class ChartTests
     Public Sub Dispose() Implements IDisposable.Dispose
         Global.EMS_Analyzer.My.MyProject.Forms.dlgGraphSettings = Nothing
         f.Dispose()
-        If prior Is Nothing Then IO.File.Delete(sDb) Else IO.File.WriteAllBytes(sDb, prior)
     End Sub
 
     ' Runs open, which shows a modal dialog; the dialog goes to act from the message loop, and the

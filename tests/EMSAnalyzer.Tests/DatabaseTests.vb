@@ -5,29 +5,16 @@ Imports Xunit
 Imports Forms = System.Windows.Forms
 
 ' The jobs that read and write the program's three databases, each run on fresh copies of the
-' shipped databases placed beside the program and put back afterwards.
+' shipped databases placed beside the program.
 Public Class DatabaseTests
     Implements IDisposable
 
-    Private Shared ReadOnly Files As String() = {"Settings.mdb", "Vehicle Information.mdb", "Calibration.mdb"}
-
     Public Sub New()
-        Restore()
+        PlaceShippedFiles()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         EMS_Analyzer.My.MyProject.Forms.frmMain = Nothing
-        Restore()
-    End Sub
-
-    Private Shared Sub Restore()
-        Dim src As String = AppDomain.CurrentDomain.BaseDirectory
-        Do Until File.Exists(Path.Combine(src, "001_EMSAnalyzer", "src", "Settings.mdb"))
-            src = Path.GetDirectoryName(src)
-        Loop
-        For Each f As String In Files
-            File.Copy(Path.Combine(src, "001_EMSAnalyzer", "src", f), Path.Combine(Forms.Application.StartupPath, f), True)
-        Next
     End Sub
 
     Private Shared Function Table(ByVal sFile As String, ByVal sTable As String) As DataTable

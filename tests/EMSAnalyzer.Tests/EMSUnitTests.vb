@@ -16,6 +16,7 @@ Public Class EMSUnitFixture
     Private ReadOnly tmr As New Timer With {.Interval = 100}
 
     Public Sub New()
+        PlaceShippedFiles()
         Dim bin As New IO.DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
         Dim exe As String = IO.Path.Combine(bin.FullName, "../../../../../stubs/EMSUnit/bin", bin.Parent.Name, "net48/EMSUnit.exe")
         IO.File.Delete(Link)

@@ -25,10 +25,7 @@ Public Class OptionsTests
     ' OK sets the globals and saves them where the next start's Database_Load reads them.
     <Fact>
     Public Sub Options_ShowsGlobals_RefusesBadLimit_OKSavesToSettings()
-        Dim sDb As String = IO.Path.Combine(Application.StartupPath, "Settings.mdb")
-        ' The program reads Settings.mdb beside the running exe, which here is the test host's.
-        Dim prior As Byte() = If(IO.File.Exists(sDb), IO.File.ReadAllBytes(sDb), Nothing)
-        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Settings.mdb"), sDb, True)
+        PlaceShippedFiles()
         Dim sFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "emsopt")
         Dim dlg As New dlgOptions
         Try
@@ -55,7 +52,6 @@ Public Class OptionsTests
             Assert.Equal({"75", "25", "MILE", sFolder & IO.Path.DirectorySeparatorChar, "19200"}, {gseoclimit, gseodlimit, gsUnitforDistance, gsHDDforDownload, CStr(giBaudRate)})
         Finally
             dlg.Dispose()
-            If prior Is Nothing Then IO.File.Delete(sDb) Else IO.File.WriteAllBytes(sDb, prior)
         End Try
     End Sub
 
