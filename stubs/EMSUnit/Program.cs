@@ -154,6 +154,9 @@ static class Program
 
     static int Secs() { return (int)(DateTime.Now - modeStart).TotalSeconds; }
 
+    // The current drawn while driving, in amps.
+    static double DriveAmps() { return 60 + 40 * Math.Sin(Secs() / 5.0); }
+
     // Moves the schedule on and integrates currents, SOC and counters.
     static void Step()
     {
@@ -173,7 +176,7 @@ static class Program
             ah = kwh = 0;
             socStart = soc;
         }
-        double amps = mode == "dd" ? 60 + 40 * Math.Sin(Secs() / 5.0) : mode == "cc" ? 18 : mode == "ce" ? 4 : 0;
+        double amps = mode == "dd" ? DriveAmps() : mode == "cc" ? 18 : mode == "ce" ? 4 : 0;
         ah += amps / 7200;
         kwh += amps * 96 / 7200000;
         if (mode == "dd" && rnd.Next(4) == 0) soc = Math.Max(0, soc - 1);
@@ -185,7 +188,7 @@ static class Program
     {
         bool drive = mode == "dd", charge = mode == "cc" || mode == "ce";
         int ichrg = mode == "cc" ? 1800 + rnd.Next(-20, 20) : mode == "ce" ? 400 : 0;
-        int ibatt = drive ? -(int)((60 + 40 * Math.Sin(Secs() / 5.0)) * 10) : ichrg / 10;
+        int ibatt = drive ? -(int)(DriveAmps() * 10) : ichrg / 10;
         var bv = new int[8];
         for (int i = 0; i < 8; i++)
             bv[i] = 1190 + soc * 15 / 100 + (charge ? 90 : drive ? -35 : 0) + (i * 7) % 11 + rnd.Next(3);
