@@ -1,3 +1,5 @@
+Imports System.Diagnostics
+Imports System.IO
 Imports System.Reflection
 Imports System.Windows.Forms
 Imports Xunit
@@ -52,6 +54,54 @@ Public Class OptionsTests
             Assert.Equal({"75", "25", "MILE", sFolder & IO.Path.DirectorySeparatorChar, "19200"}, {gseoclimit, gseodlimit, gsUnitforDistance, gsHDDforDownload, CStr(giBaudRate)})
         Finally
             dlg.Dispose()
+        End Try
+    End Sub
+
+    ' Help > About opens dlgAbout with the assembly's title and version; its OK closes it (a tick
+    ' that still finds it open counts, and closes it).
+    <Fact>
+    Public Sub HelpAbout_ShowsTheAssemblysTitleAndVersion_OKCloses()
+        Dim asm As Assembly = GetType(frmMain).Assembly
+        Dim sShown As String = Nothing, iLeftOpen As Integer = 0
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               Dim d As dlgAbout = Application.OpenForms.OfType(Of dlgAbout)().FirstOrDefault()
+                               If d Is Nothing Then Exit Sub
+                               If sShown IsNot Nothing Then iLeftOpen += 1 : d.Close() : Exit Sub
+                               sShown = String.Join("|", d.Text, d.lblTitle.Text, d.lblVersion.Text)
+                               d.btnOK.PerformClick()
+                           End Sub
+        t.Start()
+        Using f As New frmMain
+            f.msMain_Help_About.PerformClick()
+        End Using
+        t.Dispose()
+
+        Dim sTitle As String = asm.GetCustomAttribute(Of AssemblyTitleAttribute)().Title
+        Assert.Equal(String.Join("|", "About " & sTitle, sTitle, "Version " & asm.GetName().Version.ToString()), sShown)
+        Assert.Equal(0, iLeftOpen)
+    End Sub
+
+    ' The uninstall start as the README runs it: the built program under Mono hands its /u= product
+    ' code to <System folder>\msiexec.exe, which is /msiexec.exe here (linked to the stand-in, unless a
+    ' file is there already), and ends at once with code 0; a window shown would keep it running.
+    <Fact>
+    Public Sub UninstallStart_HandsTheProductCodeToMsiexec_EndsWithoutAWindow()
+        Dim sCode As String = "{" & Guid.NewGuid().ToString().ToUpper() & "}"
+        Dim bLinked As Boolean = Not File.Exists("/msiexec.exe")
+        If bLinked Then Process.Start("ln", "-s """ & Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../stubs/msiexec.exe")) & """ /msiexec.exe").WaitForExit()
+        Try
+            Dim psi As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "EMSAnalyzer.exe") & """ /u=" & sCode) With {.UseShellExecute = False, .RedirectStandardOutput = True}
+            psi.EnvironmentVariables("MONO_IOMAP") = "all"
+            Using p As Process = Process.Start(psi)
+                Dim bEnded As Boolean = p.WaitForExit(30000)
+                If Not bEnded Then p.Kill()
+                Assert.True(bEnded)
+                Assert.Equal(0, p.ExitCode)
+                Assert.Equal("msiexec.exe /x " & sCode, p.StandardOutput.ReadToEnd().Trim())
+            End Using
+        Finally
+            If bLinked Then File.Delete("/msiexec.exe")
         End Try
     End Sub
 
