@@ -321,7 +321,7 @@ Partial Public Class frmMain
             Me.BeginInvoke(New DelegateForEnableControl(AddressOf DelegateFunctionForEnableControl), New Object() {lblEstdSOC, True})
             Me.BeginInvoke(New DelegateForEnableControl(AddressOf DelegateFunctionForEnableControl), New Object() {tbEstdSOC, True})
             Me.BeginInvoke(New DelegateForTextToControl(AddressOf DelegateFunctionForTextToControl), New Object() {tbEstdSOC, Format(CSng(gsParam(21)) / 10, "0.0")})
-            gdblOthers(12) = CInt(gsParam(21))
+            gdblOthers(12) = CInt(gsParam(21)) / 10.0
         Else
             Me.BeginInvoke(New DelegateForEnableControl(AddressOf DelegateFunctionForEnableControl), New Object() {lblEstdSOC, False})
             Me.BeginInvoke(New DelegateForTextToControl(AddressOf DelegateFunctionForTextToControl), New Object() {tbEstdSOC, ""})

@@ -237,8 +237,8 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' Builds a reply one received byte at a time. A line feed (10) ends the reply, and carriage
-    ''' return (13) and NUL (0) bytes are dropped. Exceptions are swallowed, so a failing handler
-    ''' loses only the current reply.
+    ''' return (13) and NUL (0) bytes are dropped. Exceptions are swallowed and the buffer is
+    ''' cleared, so a failing handler loses only the current reply.
     ''' </summary>
     Public Sub DelegateFunctionForspEMS_Read(ByVal byRxd As Byte)
 
@@ -259,6 +259,8 @@ Partial Public Class frmMain
             End If
 
         Catch ex As Exception
+
+            gsEMS = ""
 
         End Try
 

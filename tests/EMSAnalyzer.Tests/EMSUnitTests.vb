@@ -370,20 +370,24 @@ Public Class EMSUnitRuleTests
     End Sub
 
     <Fact>
-    Public Sub DriveFrame_ShowsEstdSocFromField21()
-        ' No frame from the unit may come between the one fed here and the check, and the receive
-        ' buffer starts empty, as after any line the form has read.
+    Public Sub DriveFrame_ShowsEstdSocFromField21_AfterAFrameThatFailed()
+        ' No frame from the unit may come between the ones fed here and the check, and the receive
+        ' buffer starts empty, as after any line the form has read. The first frame's bad Ichrg
+        ' fails its handling, and the next frame must still be read alone.
         f.Disconnect()
         EMSUnitFixture.Pump(200)
         gsEMS = ""
         f.Functions_Disable()
         gbMonitor = True : gbCommand = False : gbReset = True : gbDownload_Monitor = False : gsCarType = "DC DRIVE"
         Try
-            For Each b As Byte In Text.Encoding.ASCII.GetBytes("dd:5:57:0:-600:1231:1238:1235:1241:1238:1234:1241:1235:9893:252:0:0:0:500:10:0:765:95:60:48:3:250:41:37:31:59:" & vbCrLf)
+            For Each b As Byte In Text.Encoding.ASCII.GetBytes("dd:5:57:x:-600:1231:1238:1235:1241:1238:1234:1241:1235:9893:252:0:0:0:500:10:0:765:95:60:48:3:250:41:37:31:59:" & vbCrLf &
+                                                                "dd:5:57:0:-600:1231:1238:1235:1241:1238:1234:1241:1235:9893:252:0:0:0:500:10:0:765:95:60:48:3:250:41:37:31:59:" & vbCrLf)
                 f.DelegateFunctionForspEMS_Read(b)
             Next
             EMSUnitFixture.Pump(300)
             Assert.Equal({"76.5", "95"}, {f.tbEstdSOC.Text, f.tbVarm.Text})
+            ' The chart plots the value the box shows.
+            Assert.Equal(76.5, gdblOthers(12))
         Finally
             gbMonitor = False
         End Try
