@@ -336,16 +336,19 @@ Partial Public Class frmMain
             gsCommand = staCmd & sCRCValue
             Return True
         Catch ex As Exception
-            ' Any exception, such as CInt overflow, makes the call fail without telling the
-            ' operator, and gsCommand keeps its earlier value.
+            ' Any exception, such as CInt overflow, makes the call fail with its message, and
+            ' gsCommand keeps its earlier value.
+            MsgBox(ex.Message)
             Return False
         End Try
     End Function
     ''' <summary>
     ''' Turns one entry into a fixed-width field followed by a colon. For example, "250" becomes
-    ''' "00250:".
+    ''' "00250:". The entry is sent as the integer that the range check tested, so " 250" and
+    ''' "250.0" become "00250:" too.
     ''' </summary>
     Private Function Calibration_Complete(ByVal sCalib As String) As String
+        sCalib = CStr(CInt(sCalib))
         ' Five digits fit the largest allowed value, 65535. Text that is already five or more
         ' characters is not padded or cut, so the field can be longer than five.
         Do While sCalib.Length < 5

@@ -67,10 +67,9 @@ Partial Public Class frmMain
                 Return False
             End If
 
-            ' CInt rounds before the comparison, so this test works on the rounded value rather
-            ' than on the exact text. The limit is 655.35 because the value is multiplied by 100
-            ' and must fit the 0 to 65535 range of a number field.
-            If (CInt(tbSWVersion_Controller.Text) < 0 Or CInt(tbSWVersion_Controller.Text) > 655.35) Then
+            ' The limit is 655.35 because the value is multiplied by 100 and must fit the 0 to
+            ' 65535 range of a number field.
+            If (CDbl(tbSWVersion_Controller.Text) < 0 Or CDbl(tbSWVersion_Controller.Text) > 655.35) Then
                 MsgBox("Value should be in between 0 and 655.35")
                 tbSWVersion_Controller.Focus()
                 Return False
@@ -99,7 +98,7 @@ Partial Public Class frmMain
                 tbSWVersion_EMS.Focus()
                 Return False
             End If
-            If (CInt(tbSWVersion_EMS.Text) < 0 Or CInt(tbSWVersion_EMS.Text) > 655.35) Then
+            If (CDbl(tbSWVersion_EMS.Text) < 0 Or CDbl(tbSWVersion_EMS.Text) > 655.35) Then
                 MsgBox("Value should be in between 0 and 655.35")
                 tbSWVersion_EMS.Focus()
                 Return False
@@ -266,6 +265,7 @@ Partial Public Class frmMain
 
             Return True
         Catch eAll As Exception
+            MsgBox(eAll.Message)
             Return False
         End Try
     End Function
@@ -310,20 +310,20 @@ Partial Public Class frmMain
             Dim dtDate As Date
             Dim dOAdate As Double
 
-            ' DateTimePicker.Value includes the time of day, so the result can have a fractional
-            ' part. It is turned into text with the current culture's decimal separator, and it is
-            ' not padded.
+            ' DateTimePicker.Value includes the time of day, which is dropped, so the day number
+            ' is whole and its text has no decimal separator. It is not padded.
             dtDate = CDate(objVehInfn)
 
-            dOAdate = dtDate.ToOADate()
+            dOAdate = dtDate.Date.ToOADate()
 
             ' A date is sent as its OLE Automation day number minus 1462.
             Return (dOAdate - 1462) & ":"
 
         Else
-            ' Any type other than "String" or "Date" is treated as a number. It is padded with
-            ' leading zeros to five characters, so "42" becomes "00042:". Longer text is not cut.
-            VehicleInformation_Complete = objVehInfn.ToString
+            ' Any type other than "String" or "Date" is treated as a number and sent as the integer
+            ' it rounds to, so " 42" and "42.0" are sent as 42. It is padded with leading zeros to
+            ' five characters, so "42" becomes "00042:". Longer text is not cut.
+            VehicleInformation_Complete = CStr(CInt(objVehInfn))
 
             While VehicleInformation_Complete.Length < 5
                 VehicleInformation_Complete = "0" & VehicleInformation_Complete

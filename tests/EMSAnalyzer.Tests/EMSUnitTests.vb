@@ -273,6 +273,11 @@ Public Class EMSUnitRuleTests
         Assert.True(f.Calibration_Validate())
         Assert.Equal(109, gsCommand.Length)
         Assert.EndsWith("00017:122", gsCommand)
+        ' An entry that passes as the integer 1 is sent as that integer.
+        Dim sCommand As String = gsCommand
+        f.tbCalib1.Text = " 1.0"
+        Assert.True(f.Calibration_Validate())
+        Assert.Equal(sCommand, gsCommand)
         f.tbCalib5.Text = "70000"
         Assert.False(f.Calibration_Validate())
         Assert.Contains("Value should be in between 0 and 65535", u.Messages)
@@ -295,7 +300,13 @@ Public Class EMSUnitRuleTests
         Next
         f.dtpDate_LastService.Value = #9/15/2023#
         Assert.True(f.VehicleInformation_Validate())
-        Assert.Equal("$WVIV1          :42143:M1          :42156:C1          :42156:00120:E1          :42164:00184:CH1         :42164:P1          :42794:00100:P2          :42794:00200:P3          :42794:00300:P4          :42794:00400:43722:00500:080", gsCommand)
+        Dim sCommand As String = "$WVIV1          :42143:M1          :42156:C1          :42156:00120:E1          :42164:00184:CH1         :42164:P1          :42794:00100:P2          :42794:00200:P3          :42794:00300:P4          :42794:00400:43722:00500:080"
+        Assert.Equal(sCommand, gsCommand)
+        ' A date's time of day and a kilometre entry's zero decimals are not sent.
+        f.dtpDate_Vehicle.Value = #5/20/2019 6:00:00 PM#
+        f.tbKms_BatteryPack1.Text = "100.0"
+        Assert.True(f.VehicleInformation_Validate())
+        Assert.Equal(sCommand, gsCommand)
         f.tbKms_BatteryPack2.Text = "70000"
         Assert.False(f.VehicleInformation_Validate())
     End Sub
