@@ -363,7 +363,7 @@ Partial Class frmMain
         'msMain_File_Exit
         '
         Me.msMain_File_Exit.Name = "msMain_File_Exit"
-        Me.msMain_File_Exit.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.X), System.Windows.Forms.Keys)
+        Me.msMain_File_Exit.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.F4), System.Windows.Forms.Keys)
         Me.msMain_File_Exit.Size = New System.Drawing.Size(176, 22)
         Me.msMain_File_Exit.Text = "E&xit"
         '
