@@ -278,7 +278,7 @@ Public Class dlgGraphSettings
                 tbBVYmax.Focus()
                 Exit Sub
             End If
-            If Trim(tbBVYmin.Text) = Trim(tbBVYmax.Text) Then
+            If CDbl(Trim(tbBVYmin.Text)) = CDbl(Trim(tbBVYmax.Text)) Then
                 MsgBox("Ymin and Ymax should not be same")
                 tbBVYmin.Focus()
                 Exit Sub
@@ -322,7 +322,7 @@ Public Class dlgGraphSettings
                 tbOthersYmax.Focus()
                 Exit Sub
             End If
-            If Trim(tbOthersYmin.Text) = Trim(tbOthersYmax.Text) Then
+            If CDbl(Trim(tbOthersYmin.Text)) = CDbl(Trim(tbOthersYmax.Text)) Then
                 MsgBox("Ymin and Ymax should not be same")
                 tbOthersYmin.Focus()
                 Exit Sub

@@ -293,6 +293,8 @@ Public Class dlgUpload
             ' rather than leftover rows.
             dgvUpload.Rows.Clear() ' reset data grid view
             If objRecordset.RecordCount = 0 Then
+                objRecordset.Close()
+                objConnection.Close()
                 Exit Sub
             End If
 

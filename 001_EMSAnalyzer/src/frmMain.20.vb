@@ -281,9 +281,10 @@ Partial Public Class frmMain
             End If
 
         Catch exp As Exception
-            ' Any exception here, including one raised in Analysis_Excel, re-enables the Analysis
-            ' menu items and clears the status. These updates are posted to the form's thread with
-            ' BeginInvoke.
+            ' Any exception here, including one raised in Analysis_Excel, stops the Analyzing
+            ' status, re-enables the Analysis menu items and clears the status. These updates are
+            ' posted to the form's thread with BeginInvoke.
+            BeginInvoke(New DelegateForEnableTimer(AddressOf DelegateFunctionForEnableTimer), New Object() {tmrAnStatus, False})
             BeginInvoke(New DelegateForEnableOrDisableToolStripItem(AddressOf DelegateFunctionForEnableOrDisableToolStripItem), New Object() {msMain_Tools_Analysis, True})
             BeginInvoke(New DelegateForEnableOrDisableToolStripItem(AddressOf DelegateFunctionForEnableOrDisableToolStripItem), New Object() {tsMain_Analysis, True})
             BeginInvoke(New DelegateForTextToToolStripStatusLabel(AddressOf DelegateFunctionForTextToToolStripStatusLabel), New Object() {tsslStatus, ""})

@@ -50,7 +50,7 @@ Partial Public Class frmMain
             Next
             excelApp(giExcelObjCount).Workbooks("Faults.xls").Close()
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
 
