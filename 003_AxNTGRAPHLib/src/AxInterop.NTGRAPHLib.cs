@@ -64,17 +64,15 @@ namespace AxNTGRAPHLib
 		/// <exclude/>
 		public virtual void CursorPosition(double x, double y)
 		{
-			_DNTGraphEvents_CursorPositionEvent e = new _DNTGraphEvents_CursorPositionEvent(x, y);
 			// The wrapper, not the multicaster, is passed as sender so handlers see the control
 			// they subscribed to.
-			this.parent.RaiseOnCursorPosition(this.parent, e);
+			this.parent.RaiseOnCursorPosition(this.parent, new _DNTGraphEvents_CursorPositionEvent(x, y));
 		}
 		
 		/// <exclude/>
 		public virtual void TrackModeChanged(NTGRAPHLib.TrackModeState lNewState)
 		{
-			_DNTGraphEvents_TrackModeChangedEvent e = new _DNTGraphEvents_TrackModeChangedEvent(lNewState);
-			this.parent.RaiseOnTrackModeChanged(this.parent, e);
+			this.parent.RaiseOnTrackModeChanged(this.parent, new _DNTGraphEvents_TrackModeChangedEvent(lNewState));
 		}
 		
 		/// <exclude/>
@@ -82,8 +80,7 @@ namespace AxNTGRAPHLib
 		{
 			// The native Click carries no data, so an empty EventArgs is sent to satisfy the
 			// standard EventHandler signature.
-			System.EventArgs e = new System.EventArgs();
-			this.parent.RaiseOnClickEvent(this.parent, e);
+			this.parent.RaiseOnClickEvent(this.parent, new System.EventArgs());
 		}
 	}
 	

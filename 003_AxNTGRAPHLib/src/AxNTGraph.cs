@@ -1502,9 +1502,7 @@ namespace AxNTGRAPHLib
             {
                 throw new AxHost.InvalidActiveXStateException("get_ElementXValue", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            // The explicit cast to double matches the declared return type of this wrapper.
-            double ret = (double)this.ocx.get_ElementXValue(index, elementID);
-            return ret;
+            return this.ocx.get_ElementXValue(index, elementID);
         }
 
         /// <summary>
@@ -1530,8 +1528,7 @@ namespace AxNTGRAPHLib
             {
                 throw new AxHost.InvalidActiveXStateException("get_ElementYValue", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            double ret = (double)this.ocx.get_ElementYValue(index, elementID);
-            return ret;
+            return this.ocx.get_ElementYValue(index, elementID);
         }
 
         /// <summary>
