@@ -970,13 +970,11 @@ namespace NTGRAPHLib
         /// </summary>
         private void Init()
         {
-            IConnectionPoint tmpConnectionPoint = null;
-            Guid tmpIID = new Guid(new byte[] { 229, 223, 154, 213, 82, 27, 213, 69, 174, 29, 143, 161, 70, 21, 33, 84 });
+            Guid tmpIID = typeof(_DNTGraphEvents).GUID;
             // This wrapper throws on a failing result, so an unsupported container leaves the
             // connection point and the list unset. The add then fails without registering
             // anything.
-            this.m_ConnectionPointContainer.FindConnectionPoint(ref tmpIID, out tmpConnectionPoint);
-            this.m_ConnectionPoint = ((IConnectionPoint)(tmpConnectionPoint));
+            this.m_ConnectionPointContainer.FindConnectionPoint(ref tmpIID, out this.m_ConnectionPoint);
             this.m_aEventSinkHelpers = new ArrayList();
         }
         
