@@ -35,7 +35,7 @@ Partial Class frmMain
     Friend WithEvents lblIarm As System.Windows.Forms.Label
     Friend WithEvents lblVfld As System.Windows.Forms.Label
     Friend WithEvents tpCalibration As System.Windows.Forms.TabPage
-    Friend WithEvents tpVehicleInformatiion As System.Windows.Forms.TabPage
+    Friend WithEvents tpVehicleInformation As System.Windows.Forms.TabPage
     Friend WithEvents tpSummaryAndError As System.Windows.Forms.TabPage
     Friend WithEvents tpExtraSettings As System.Windows.Forms.TabPage
     Friend WithEvents lblCharge As System.Windows.Forms.Label

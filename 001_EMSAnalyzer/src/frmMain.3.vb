@@ -44,7 +44,7 @@ Partial Public Class frmMain
         Me.BeginInvoke(New DelegateForEnableOrDisableToolStripItem(AddressOf DelegateFunctionForEnableOrDisableToolStripItem), tsMain_Connect, False)
 
         'enable
-        Me.BeginInvoke(New DelegateForEnableOrDisableToolStripItem(AddressOf DelegateFunctionForEnableOrDisableToolStripItem), tsMain_sconnect, True)
+        Me.BeginInvoke(New DelegateForEnableOrDisableToolStripItem(AddressOf DelegateFunctionForEnableOrDisableToolStripItem), tsMain_Disconnect, True)
     End Sub
 #End Region
 End Class

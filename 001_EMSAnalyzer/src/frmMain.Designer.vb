@@ -49,7 +49,7 @@ Partial Class frmMain
         Me.msMain_Help_About = New System.Windows.Forms.ToolStripMenuItem
         Me.tsMain = New System.Windows.Forms.ToolStrip
         Me.tsMain_Connect = New System.Windows.Forms.ToolStripButton
-        Me.tsMain_sconnect = New System.Windows.Forms.ToolStripButton
+        Me.tsMain_Disconnect = New System.Windows.Forms.ToolStripButton
         Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator
         Me.tsMain_Read = New System.Windows.Forms.ToolStripButton
         Me.tsMain_Write = New System.Windows.Forms.ToolStripButton
@@ -222,7 +222,7 @@ Partial Class frmMain
         Me.tbCalib5 = New System.Windows.Forms.TextBox
         Me.tbCalib3 = New System.Windows.Forms.TextBox
         Me.tbCalib2 = New System.Windows.Forms.TextBox
-        Me.tpVehicleInformatiion = New System.Windows.Forms.TabPage
+        Me.tpVehicleInformation = New System.Windows.Forms.TabPage
         Me.Label101 = New System.Windows.Forms.Label
         Me.tbSWVersion_Controller = New System.Windows.Forms.TextBox
         Me.tbKms_LastService = New System.Windows.Forms.TextBox
@@ -318,7 +318,7 @@ Partial Class frmMain
         CType(Me.ntgBV, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.GroupBox1.SuspendLayout()
         Me.tpCalibration.SuspendLayout()
-        Me.tpVehicleInformatiion.SuspendLayout()
+        Me.tpVehicleInformation.SuspendLayout()
         Me.tpSummaryAndError.SuspendLayout()
         Me.tpExtraSettings.SuspendLayout()
         CType(Me.trbSetSOC, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -570,7 +570,7 @@ Partial Class frmMain
         'tsMain
         '
         Me.tsMain.ImageScalingSize = New System.Drawing.Size(32, 32)
-        Me.tsMain.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsMain_Connect, Me.tsMain_sconnect, Me.ToolStripSeparator3, Me.tsMain_Read, Me.tsMain_Write, Me.ToolStripSeparator5, Me.tsMain_Download, Me.tsMain_Stop, Me.tsMain_Upload, Me.ToolStripSeparator6, Me.tsMain_ZoomGraph, Me.tsMain_Analysis, Me.ToolStripSeparator47})
+        Me.tsMain.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsMain_Connect, Me.tsMain_Disconnect, Me.ToolStripSeparator3, Me.tsMain_Read, Me.tsMain_Write, Me.ToolStripSeparator5, Me.tsMain_Download, Me.tsMain_Stop, Me.tsMain_Upload, Me.ToolStripSeparator6, Me.tsMain_ZoomGraph, Me.tsMain_Analysis, Me.ToolStripSeparator47})
         Me.tsMain.Location = New System.Drawing.Point(0, 24)
         Me.tsMain.Name = "tsMain"
         Me.tsMain.Size = New System.Drawing.Size(792, 39)
@@ -586,14 +586,14 @@ Partial Class frmMain
         Me.tsMain_Connect.Size = New System.Drawing.Size(36, 36)
         Me.tsMain_Connect.Text = "Connect"
         '
-        'tsMain_sconnect
+        'tsMain_Disconnect
         '
-        Me.tsMain_sconnect.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.tsMain_sconnect.Image = CType(resources.GetObject("tsMain_sconnect.Image"), System.Drawing.Image)
-        Me.tsMain_sconnect.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.tsMain_sconnect.Name = "tsMain_sconnect"
-        Me.tsMain_sconnect.Size = New System.Drawing.Size(36, 36)
-        Me.tsMain_sconnect.Text = "Disconnect"
+        Me.tsMain_Disconnect.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.tsMain_Disconnect.Image = CType(resources.GetObject("tsMain_Disconnect.Image"), System.Drawing.Image)
+        Me.tsMain_Disconnect.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.tsMain_Disconnect.Name = "tsMain_Disconnect"
+        Me.tsMain_Disconnect.Size = New System.Drawing.Size(36, 36)
+        Me.tsMain_Disconnect.Text = "Disconnect"
         '
         'ToolStripSeparator3
         '
@@ -796,7 +796,7 @@ Partial Class frmMain
         '
         Me.tcMain.Controls.Add(Me.tpMonitor)
         Me.tcMain.Controls.Add(Me.tpCalibration)
-        Me.tcMain.Controls.Add(Me.tpVehicleInformatiion)
+        Me.tcMain.Controls.Add(Me.tpVehicleInformation)
         Me.tcMain.Controls.Add(Me.tpSummaryAndError)
         Me.tcMain.Controls.Add(Me.tpExtraSettings)
         Me.tcMain.Dock = System.Windows.Forms.DockStyle.Fill
@@ -2567,67 +2567,67 @@ Partial Class frmMain
         Me.tbCalib2.Size = New System.Drawing.Size(60, 21)
         Me.tbCalib2.TabIndex = 129
         '
-        'tpVehicleInformatiion
+        'tpVehicleInformation
         '
-        Me.tpVehicleInformatiion.BackColor = System.Drawing.SystemColors.Control
-        Me.tpVehicleInformatiion.Controls.Add(Me.Label101)
-        Me.tpVehicleInformatiion.Controls.Add(Me.tbSWVersion_Controller)
-        Me.tpVehicleInformatiion.Controls.Add(Me.tbKms_LastService)
-        Me.tpVehicleInformatiion.Controls.Add(Me.tbKms_BatteryPack4)
-        Me.tpVehicleInformatiion.Controls.Add(Me.Label102)
-        Me.tpVehicleInformatiion.Controls.Add(Me.Label104)
-        Me.tpVehicleInformatiion.Controls.Add(Me.Label107)
-        Me.tpVehicleInformatiion.Controls.Add(Me.tbKms_BatteryPack3)
-        Me.tpVehicleInformatiion.Controls.Add(Me.Label110)
-        Me.tpVehicleInformatiion.Controls.Add(Me.tbKms_BatteryPack2)
-        Me.tpVehicleInformatiion.Controls.Add(Me.Label113)
-        Me.tpVehicleInformatiion.Controls.Add(Me.tbKms_BatteryPack1)
-        Me.tpVehicleInformatiion.Controls.Add(Me.Label115)
-        Me.tpVehicleInformatiion.Controls.Add(Me.tbSWVersion_EMS)
-        Me.tpVehicleInformatiion.Controls.Add(Me.dtpDate_Charger)
-        Me.tpVehicleInformatiion.Controls.Add(Me.Label100)
-        Me.tpVehicleInformatiion.Controls.Add(Me.dtpDate_LastService)
-        Me.tpVehicleInformatiion.Controls.Add(Me.dtpDate_BatteryPack4)
-        Me.tpVehicleInformatiion.Controls.Add(Me.dtpDate_BatteryPack1)
-        Me.tpVehicleInformatiion.Controls.Add(Me.dtpDate_BatteryPack3)
-        Me.tpVehicleInformatiion.Controls.Add(Me.dtpDate_BatteryPack2)
-        Me.tpVehicleInformatiion.Controls.Add(Me.dtpDate_EMS)
-        Me.tpVehicleInformatiion.Controls.Add(Me.dtpDate_Vehicle)
-        Me.tpVehicleInformatiion.Controls.Add(Me.dtpDate_Controller)
-        Me.tpVehicleInformatiion.Controls.Add(Me.dtpDate_Motor)
-        Me.tpVehicleInformatiion.Controls.Add(Me.Label103)
-        Me.tpVehicleInformatiion.Controls.Add(Me.Label105)
-        Me.tpVehicleInformatiion.Controls.Add(Me.Label108)
-        Me.tpVehicleInformatiion.Controls.Add(Me.Label111)
-        Me.tpVehicleInformatiion.Controls.Add(Me.Label114)
-        Me.tpVehicleInformatiion.Controls.Add(Me.Label116)
-        Me.tpVehicleInformatiion.Controls.Add(Me.Label117)
-        Me.tpVehicleInformatiion.Controls.Add(Me.Label118)
-        Me.tpVehicleInformatiion.Controls.Add(Me.Label119)
-        Me.tpVehicleInformatiion.Controls.Add(Me.Label106)
-        Me.tpVehicleInformatiion.Controls.Add(Me.Label109)
-        Me.tpVehicleInformatiion.Controls.Add(Me.Label112)
-        Me.tpVehicleInformatiion.Controls.Add(Me.Label120)
-        Me.tpVehicleInformatiion.Controls.Add(Me.Label121)
-        Me.tpVehicleInformatiion.Controls.Add(Me.Label122)
-        Me.tpVehicleInformatiion.Controls.Add(Me.Label123)
-        Me.tpVehicleInformatiion.Controls.Add(Me.Label128)
-        Me.tpVehicleInformatiion.Controls.Add(Me.Label129)
-        Me.tpVehicleInformatiion.Controls.Add(Me.tbBatteryPack4SerialNumber)
-        Me.tpVehicleInformatiion.Controls.Add(Me.tbBatteryPack3SerialNumber)
-        Me.tpVehicleInformatiion.Controls.Add(Me.tbBatteryPack2SerialNumber)
-        Me.tpVehicleInformatiion.Controls.Add(Me.tbBatteryPack1SerialNumber)
-        Me.tpVehicleInformatiion.Controls.Add(Me.tbChargerSerialNumber)
-        Me.tpVehicleInformatiion.Controls.Add(Me.tbEMSSerialNumber)
-        Me.tpVehicleInformatiion.Controls.Add(Me.tbControllerSerialNumber)
-        Me.tpVehicleInformatiion.Controls.Add(Me.tbMotorSerialNumber)
-        Me.tpVehicleInformatiion.Controls.Add(Me.tbVehicleSerialNumber)
-        Me.tpVehicleInformatiion.Location = New System.Drawing.Point(4, 22)
-        Me.tpVehicleInformatiion.Name = "tpVehicleInformatiion"
-        Me.tpVehicleInformatiion.Padding = New System.Windows.Forms.Padding(3)
-        Me.tpVehicleInformatiion.Size = New System.Drawing.Size(784, 455)
-        Me.tpVehicleInformatiion.TabIndex = 3
-        Me.tpVehicleInformatiion.Text = "Vehicle Information"
+        Me.tpVehicleInformation.BackColor = System.Drawing.SystemColors.Control
+        Me.tpVehicleInformation.Controls.Add(Me.Label101)
+        Me.tpVehicleInformation.Controls.Add(Me.tbSWVersion_Controller)
+        Me.tpVehicleInformation.Controls.Add(Me.tbKms_LastService)
+        Me.tpVehicleInformation.Controls.Add(Me.tbKms_BatteryPack4)
+        Me.tpVehicleInformation.Controls.Add(Me.Label102)
+        Me.tpVehicleInformation.Controls.Add(Me.Label104)
+        Me.tpVehicleInformation.Controls.Add(Me.Label107)
+        Me.tpVehicleInformation.Controls.Add(Me.tbKms_BatteryPack3)
+        Me.tpVehicleInformation.Controls.Add(Me.Label110)
+        Me.tpVehicleInformation.Controls.Add(Me.tbKms_BatteryPack2)
+        Me.tpVehicleInformation.Controls.Add(Me.Label113)
+        Me.tpVehicleInformation.Controls.Add(Me.tbKms_BatteryPack1)
+        Me.tpVehicleInformation.Controls.Add(Me.Label115)
+        Me.tpVehicleInformation.Controls.Add(Me.tbSWVersion_EMS)
+        Me.tpVehicleInformation.Controls.Add(Me.dtpDate_Charger)
+        Me.tpVehicleInformation.Controls.Add(Me.Label100)
+        Me.tpVehicleInformation.Controls.Add(Me.dtpDate_LastService)
+        Me.tpVehicleInformation.Controls.Add(Me.dtpDate_BatteryPack4)
+        Me.tpVehicleInformation.Controls.Add(Me.dtpDate_BatteryPack1)
+        Me.tpVehicleInformation.Controls.Add(Me.dtpDate_BatteryPack3)
+        Me.tpVehicleInformation.Controls.Add(Me.dtpDate_BatteryPack2)
+        Me.tpVehicleInformation.Controls.Add(Me.dtpDate_EMS)
+        Me.tpVehicleInformation.Controls.Add(Me.dtpDate_Vehicle)
+        Me.tpVehicleInformation.Controls.Add(Me.dtpDate_Controller)
+        Me.tpVehicleInformation.Controls.Add(Me.dtpDate_Motor)
+        Me.tpVehicleInformation.Controls.Add(Me.Label103)
+        Me.tpVehicleInformation.Controls.Add(Me.Label105)
+        Me.tpVehicleInformation.Controls.Add(Me.Label108)
+        Me.tpVehicleInformation.Controls.Add(Me.Label111)
+        Me.tpVehicleInformation.Controls.Add(Me.Label114)
+        Me.tpVehicleInformation.Controls.Add(Me.Label116)
+        Me.tpVehicleInformation.Controls.Add(Me.Label117)
+        Me.tpVehicleInformation.Controls.Add(Me.Label118)
+        Me.tpVehicleInformation.Controls.Add(Me.Label119)
+        Me.tpVehicleInformation.Controls.Add(Me.Label106)
+        Me.tpVehicleInformation.Controls.Add(Me.Label109)
+        Me.tpVehicleInformation.Controls.Add(Me.Label112)
+        Me.tpVehicleInformation.Controls.Add(Me.Label120)
+        Me.tpVehicleInformation.Controls.Add(Me.Label121)
+        Me.tpVehicleInformation.Controls.Add(Me.Label122)
+        Me.tpVehicleInformation.Controls.Add(Me.Label123)
+        Me.tpVehicleInformation.Controls.Add(Me.Label128)
+        Me.tpVehicleInformation.Controls.Add(Me.Label129)
+        Me.tpVehicleInformation.Controls.Add(Me.tbBatteryPack4SerialNumber)
+        Me.tpVehicleInformation.Controls.Add(Me.tbBatteryPack3SerialNumber)
+        Me.tpVehicleInformation.Controls.Add(Me.tbBatteryPack2SerialNumber)
+        Me.tpVehicleInformation.Controls.Add(Me.tbBatteryPack1SerialNumber)
+        Me.tpVehicleInformation.Controls.Add(Me.tbChargerSerialNumber)
+        Me.tpVehicleInformation.Controls.Add(Me.tbEMSSerialNumber)
+        Me.tpVehicleInformation.Controls.Add(Me.tbControllerSerialNumber)
+        Me.tpVehicleInformation.Controls.Add(Me.tbMotorSerialNumber)
+        Me.tpVehicleInformation.Controls.Add(Me.tbVehicleSerialNumber)
+        Me.tpVehicleInformation.Location = New System.Drawing.Point(4, 22)
+        Me.tpVehicleInformation.Name = "tpVehicleInformation"
+        Me.tpVehicleInformation.Padding = New System.Windows.Forms.Padding(3)
+        Me.tpVehicleInformation.Size = New System.Drawing.Size(784, 455)
+        Me.tpVehicleInformation.TabIndex = 3
+        Me.tpVehicleInformation.Text = "Vehicle Information"
         '
         'Label101
         '
@@ -3395,8 +3395,8 @@ Partial Class frmMain
         Me.GroupBox1.PerformLayout()
         Me.tpCalibration.ResumeLayout(False)
         Me.tpCalibration.PerformLayout()
-        Me.tpVehicleInformatiion.ResumeLayout(False)
-        Me.tpVehicleInformatiion.PerformLayout()
+        Me.tpVehicleInformation.ResumeLayout(False)
+        Me.tpVehicleInformation.PerformLayout()
         Me.tpSummaryAndError.ResumeLayout(False)
         Me.tpSummaryAndError.PerformLayout()
         Me.tpExtraSettings.ResumeLayout(False)

@@ -42,7 +42,7 @@ Partial Public Class frmMain
     ''' has to be set along with the menu item.
     ''' </summary>
     Friend WithEvents tsMain_Connect As System.Windows.Forms.ToolStripButton
-    Friend WithEvents tsMain_sconnect As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsMain_Disconnect As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
     ''' <summary>
     ''' Each toolbar button here has a matching msMain_Actions item. They are separate controls, so

@@ -156,7 +156,7 @@ Public Class DatabaseTests
             Next
             f.VehicleInformation_Database_Update()
         Next
-        f.tcMain.SelectedTab = f.tpVehicleInformatiion
+        f.tcMain.SelectedTab = f.tpVehicleInformation
         Dim iRows As Integer
 
         Drive(AddressOf f.Upload, Sub(dlg)

@@ -36,7 +36,7 @@ Public Class MainFormTests
             t.Dispose()
         End Try
 
-        Assert.Equal({"tpCalibration True True False False", "tpVehicleInformatiion True True False False", "tpMonitor False False True True", "tpMonitor False False True True"}, seen)
+        Assert.Equal({"tpCalibration True True False False", "tpVehicleInformation True True False False", "tpMonitor False False True True", "tpMonitor False False True True"}, seen)
         Assert.False(bLeftOpen)
     End Sub
 
