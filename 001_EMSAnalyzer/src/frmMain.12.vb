@@ -33,7 +33,7 @@ Partial Public Class frmMain
         For i = 0 To 7
             gdblBV(i) = 0
         Next
-        For i = 0 To 22
+        For i = 0 To intNumOthers
             gdblOthers(i) = 0
         Next
 
@@ -131,8 +131,7 @@ Partial Public Class frmMain
             ' constructor throws. The exception is swallowed, so gdblTime keeps its last value
             ' while the text box still shows the full hours.
             Try
-                Dim myDateTime As New Date(2008, 12, 5, intHr, intMin, intSec, New GregorianCalendar)
-                gdblTime = myDateTime.ToOADate
+                gdblTime = New Date(2008, 12, 5, intHr, intMin, intSec, New GregorianCalendar).ToOADate
             Catch ex As Exception
             End Try
 

@@ -397,9 +397,8 @@ Partial Public Class frmMain
 
         Dim iIndex As Integer = 1
         Dim sChar As String
-        Dim varCarNumLen As Integer = Len(sCarNum)
 
-        For iIndex = 1 To varCarNumLen
+        For iIndex = 1 To Len(sCarNum)
             sChar = Mid(sCarNum, iIndex, 1)
 
             If sChar = "\" Or sChar = "/" Or sChar = ":" Or sChar = "*" Or sChar = "?" Or sChar = "<" Or sChar = ">" Or sChar = "|" Or Asc(sChar) = 34 Or Asc(sChar) < 32 Or Asc(sChar) > 126 Then ' Or text contains a    ", which has ASCII value 34
