@@ -131,7 +131,7 @@ Partial Public Class frmMain
 
 #Region "Monitor Battery Voltage Graph Updater"
 
-    '  Code to Build the nTGraph control to show individual battery voltages      '
+    '  Code to Build the NTGraph control to show individual battery voltages      '
     Public Sub Monitor_BatteryVoltages_spEmsDisconnected()
 
         ' ClearGraph comes first so that the element setup below starts from a cleared graph

@@ -90,9 +90,6 @@ Partial Public Class frmMain
     Friend WithEvents msMain_Tools_Graph_Zoom_Reset As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents msMain_Tools_Graph_Settings As System.Windows.Forms.ToolStripMenuItem
-    ''' <summary>
-    ''' This is a UI-thread timer, like tmrTimeOut, and the same Interval and Tick rules apply.
-    ''' </summary>
     Friend WithEvents tmrMode As System.Windows.Forms.Timer
     ''' <summary>
     ''' Setting Value outside Minimum..Maximum throws ArgumentOutOfRangeException, so clamp any
@@ -103,10 +100,6 @@ Partial Public Class frmMain
     Friend WithEvents lblSetSOC As System.Windows.Forms.Label
     Friend WithEvents lbltrb2 As System.Windows.Forms.Label
     Friend WithEvents lbltrb1 As System.Windows.Forms.Label
-    ''' <summary>
-    ''' These three radio buttons follow the same container rule as the action buttons above, which
-    ''' is separate from them.
-    ''' </summary>
     Friend WithEvents rbSummaryandError As System.Windows.Forms.RadioButton
     Friend WithEvents rbError As System.Windows.Forms.RadioButton
     Friend WithEvents rbSummary As System.Windows.Forms.RadioButton
@@ -118,14 +111,13 @@ Partial Public Class frmMain
     Friend WithEvents msMain_Tools_Analysis_BatteryWarranty As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
     ''' <summary>
-    ''' The same threading rules apply here as to the other workers. An exception thrown in DoWork
-    ''' does not escape; it arrives in RunWorkerCompleted through e.Error, and reading e.Result then
-    ''' throws.
+    ''' An exception thrown in DoWork does not escape; it arrives in RunWorkerCompleted through
+    ''' e.Error, and reading e.Result then throws.
     ''' </summary>
     Friend WithEvents bgwBatteryWarranty As System.ComponentModel.BackgroundWorker
     ''' <summary>
-    ''' This is a UI-thread timer with the same rules as tmrTimeOut. Ticks do not overlap, because
-    ''' the next Tick waits for the message loop.
+    ''' This is a UI-thread timer. Ticks do not overlap, because the next Tick waits for the message
+    ''' loop.
     ''' </summary>
     Friend WithEvents tmrStatus As System.Windows.Forms.Timer
     Friend WithEvents tmrAnStatus As System.Windows.Forms.Timer
