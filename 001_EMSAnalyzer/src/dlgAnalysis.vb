@@ -211,7 +211,7 @@ Public Class dlgAnalysis
             End If
         End If
 
-        'Store the selected value in the globvardec
+        'Store the selected value in the ModgVarDec globals
         gsAnalysis_CarNum = Trim(tbCarNum.Text)
         gsAnalysis_CarType = cbCarType.Text
         gsAnalysis_BatteryType = cbBatteryType.Text
@@ -232,7 +232,7 @@ Public Class dlgAnalysis
             gsAnalysis_DataType = "SUMERR"
         End If
 
-        'Store the unit of distance of the selected value in the globvardec
+        'Store the unit of distance of the selected value in the ModgVarDec globals
         If cbDataType.Text = "Summary and Error" Or cbDataType.Text = "Drive" Or cbDataType.Text = "Idle (Drive)" Then
             gsAnalysis_UnitOfDistance = cbUnitforDistance.Text
         Else

@@ -15,22 +15,22 @@ Public Class dlgBatteryWarranty
         bTemp = False
 
         Try
-            Dim observationChangeConn As New ADODB.Connection
-            observationChangeConn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Persist Security Info=False;User ID=Admin;" & _
+            Dim cnDB As New ADODB.Connection
+            cnDB.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Persist Security Info=False;User ID=Admin;" & _
                 "Data Source=" & Application.StartupPath & "\Settings.mdb;Mode=Share Deny None;Extended Properties=';COUNTRY=0;CP=1252;LANGID=0x0409';Locale Identifier=1033;" & _
                 "Jet OLEDB:System database='';Jet OLEDB:Registry Path='';Jet OLEDB:Database Password='YOUR_DB_PASSWORD';" & _
                 "Jet OLEDB:Global Partial Bulk Ops=2"
-            observationChangeConn.Open()
+            cnDB.Open()
 
-            Dim observationChangeRs As New ADODB.Recordset
+            Dim rsDB As New ADODB.Recordset
             ' A client-side cursor gives a real RecordCount, which the loop below relies on.
-            observationChangeRs.CursorLocation = ADODB.CursorLocationEnum.adUseClient
+            rsDB.CursorLocation = ADODB.CursorLocationEnum.adUseClient
 
             ' Any car type other than "DC DRIVE" reads the AC table.
             If cbCarType.Text = "DC DRIVE" Then
-                observationChangeRs.Open("SELECT * FROM BatteryType_DCDRIVE", observationChangeConn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
+                rsDB.Open("SELECT * FROM BatteryType_DCDRIVE", cnDB, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
             Else
-                observationChangeRs.Open("SELECT * FROM BatteryType_ACDRIVE", observationChangeConn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
+                rsDB.Open("SELECT * FROM BatteryType_ACDRIVE", cnDB, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
             End If
 
             Dim sBatteryName As String
@@ -39,14 +39,14 @@ Public Class dlgBatteryWarranty
             ' it.
             cbBatteryType.Items.Clear()
 
-            If observationChangeRs.RecordCount > 0 Then
-                observationChangeRs.MoveFirst()
+            If rsDB.RecordCount > 0 Then
+                rsDB.MoveFirst()
 
-                For i = 0 To observationChangeRs.RecordCount - 1
+                For i = 0 To rsDB.RecordCount - 1
                     ' A row that fails to read, such as a null BatteryType, is skipped, and
                     ' MoveNext still runs.
                     Try
-                        sBatteryName = observationChangeRs.Fields("BatteryType").Value
+                        sBatteryName = rsDB.Fields("BatteryType").Value
                         cbBatteryType.Items.Add(sBatteryName)
 
                         If sBatteryName = gsBatteryType Then bTemp = True
@@ -54,7 +54,7 @@ Public Class dlgBatteryWarranty
 
                     End Try
 
-                    observationChangeRs.MoveNext()
+                    rsDB.MoveNext()
                 Next
 
                 ' Keeps the current global battery type if this car type offers it; otherwise
@@ -66,8 +66,8 @@ Public Class dlgBatteryWarranty
                 End If
             End If
 
-            observationChangeRs.Close()
-            observationChangeConn.Close()
+            rsDB.Close()
+            cnDB.Close()
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -83,20 +83,20 @@ Public Class dlgBatteryWarranty
         bTemp = False
 
         Try
-            Dim observationChangeConn As New ADODB.Connection
-            observationChangeConn.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Persist Security Info=False;User ID=Admin;" & _
+            Dim cnDB As New ADODB.Connection
+            cnDB.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Persist Security Info=False;User ID=Admin;" & _
                 "Data Source=" & Application.StartupPath & "\Settings.mdb;Mode=Share Deny None;Extended Properties=';COUNTRY=0;CP=1252;LANGID=0x0409';Locale Identifier=1033;" & _
                 "Jet OLEDB:System database='';Jet OLEDB:Registry Path='';Jet OLEDB:Database Password='YOUR_DB_PASSWORD';" & _
                 "Jet OLEDB:Global Partial Bulk Ops=2"
-            observationChangeConn.Open()
+            cnDB.Open()
 
-            Dim observationChangeRs As New ADODB.Recordset
-            observationChangeRs.CursorLocation = ADODB.CursorLocationEnum.adUseClient
+            Dim rsDB As New ADODB.Recordset
+            rsDB.CursorLocation = ADODB.CursorLocationEnum.adUseClient
 
             If cbCarType.Text = "DC DRIVE" Then
-                observationChangeRs.Open("SELECT * FROM BatteryType_DCDRIVE", observationChangeConn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
+                rsDB.Open("SELECT * FROM BatteryType_DCDRIVE", cnDB, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
             Else
-                observationChangeRs.Open("SELECT * FROM BatteryType_ACDRIVE", observationChangeConn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
+                rsDB.Open("SELECT * FROM BatteryType_ACDRIVE", cnDB, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
             End If
 
             Dim sBatteryName As String
@@ -106,15 +106,15 @@ Public Class dlgBatteryWarranty
             sBatteryVer = ""
             cbEMSSWVer.Items.Clear()
 
-            If observationChangeRs.RecordCount > 0 Then
-                observationChangeRs.MoveFirst()
+            If rsDB.RecordCount > 0 Then
+                rsDB.MoveFirst()
 
-                For i = 0 To observationChangeRs.RecordCount - 1
+                For i = 0 To rsDB.RecordCount - 1
                     Try
-                        sBatteryName = observationChangeRs.Fields("BatteryType").Value
+                        sBatteryName = rsDB.Fields("BatteryType").Value
 
                         If sBatteryName = cbBatteryType.Text Then
-                            sBatteryVer = observationChangeRs.Fields("EMSSWVer").Value
+                            sBatteryVer = rsDB.Fields("EMSSWVer").Value
 
                             ' EMSSWVer is a list of versions, each ending in a colon. For example,
                             ' "A:B:" gives "A" and "B", and text after the last colon is not
@@ -134,15 +134,15 @@ Public Class dlgBatteryWarranty
 
                     End Try
 
-                    observationChangeRs.MoveNext()
+                    rsDB.MoveNext()
                 Next
 
                 ' Selects the first version only when a matching battery row was found.
                 If bTemp = True Then cbEMSSWVer.Text = cbEMSSWVer.Items.Item(0).ToString
             End If
 
-            observationChangeRs.Close()
-            observationChangeConn.Close()
+            rsDB.Close()
+            cnDB.Close()
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try

@@ -87,14 +87,14 @@ Public Class dlgConnect
          '=============
          '   Variables
          '=============
-         Dim gConnectionDB As New ADODB.Connection
-         Dim gRecordsetDB As New ADODB.Recordset
+         Dim cnDB As New ADODB.Connection
+         Dim rsDB As New ADODB.Recordset
 
 
          '================================
          '   Configure Database Connection
          '================================
-         With gConnectionDB
+         With cnDB
             .ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Persist Security Info=False;User ID=Admin;Data Source=" & Application.StartupPath & "\Settings.mdb;Mode=Share Deny None;Extended Properties=';COUNTRY=0;CP=1252;LANGID=0x0409';Locale Identifier=1033;Jet OLEDB:System database='';Jet OLEDB:Registry Path='';Jet OLEDB:Database Password='DB_PASSWORD_PLACEHOLDER';Jet OLEDB:Global Partial Bulk Ops=2"
             .Open()
          End With
@@ -102,10 +102,10 @@ Public Class dlgConnect
          '================================
          '   Open Database Recordset
          '================================
-         With gRecordsetDB
-            ' 3 is a client-side cursor, which makes RecordCount reliable after Open.
-            .CursorLocation = 3
-            .Open("SELECT * FROM Settings", gConnectionDB, 2, 3, -1)
+         With rsDB
+            ' A client-side cursor makes RecordCount reliable after Open.
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
+            .Open("SELECT * FROM Settings", cnDB, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic, -1)
             ' The fields of the current record, the first row, are overwritten; an empty table
             ' raises an error that the Catch reports.
             .Fields("PortName").Value = gsPortName
@@ -117,15 +117,15 @@ Public Class dlgConnect
          '================================
          '   Close Database Connection
          '================================
-         With gRecordsetDB
+         With rsDB
             .Close()
          End With
-         With gConnectionDB
+         With cnDB
             .Close()
          End With
 
-      Catch ERR As Exception
-         MsgBox(ERR.Message)
+      Catch ex As Exception
+         MsgBox(ex.Message)
          Exit Sub
       End Try
 
@@ -145,13 +145,12 @@ Public Class dlgConnect
       '=============
       '   Variables
       '=============
-      Dim gsBatType As String
+      Dim sBatType As String
       Dim bBatTypeExist As Boolean
 
-      Dim gConnectionDB As ADODB.Connection
-      Dim gRecordsetDB As ADODB.Recordset
+      Dim cnDB As ADODB.Connection
+      Dim rsDB As ADODB.Recordset
 
-      Dim lRecCount As Integer
       Dim i As Integer
 
       Try
@@ -160,8 +159,8 @@ Public Class dlgConnect
          '================================
          '   Configure Database Connection
          '================================
-         gConnectionDB = New ADODB.Connection
-         With gConnectionDB
+         cnDB = New ADODB.Connection
+         With cnDB
             .ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Persist Security Info=False;User ID=Admin;Data Source=" & Application.StartupPath & "\Settings.mdb;Mode=Share Deny None;Extended Properties=';COUNTRY=0;CP=1252;LANGID=0x0409';Locale Identifier=1033;Jet OLEDB:System database='';Jet OLEDB:Registry Path='';Jet OLEDB:Database Password='DB_PASSWORD_PLACEHOLDER';Jet OLEDB:Global Partial Bulk Ops=2"
             .Open()
          End With
@@ -169,9 +168,9 @@ Public Class dlgConnect
          '================================
          '   Open Database Recordset
          '================================
-         gRecordsetDB = New ADODB.Recordset
-         With gRecordsetDB
-            .CursorLocation = 3
+         rsDB = New ADODB.Recordset
+         With rsDB
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
 
             '============================================
             '
@@ -181,9 +180,9 @@ Public Class dlgConnect
             gsCarType = cbCarType.Text
             ' Any value other than "DC DRIVE" reads the AC table.
             If gsCarType = "DC DRIVE" Then
-               .Open("SELECT * FROM BatteryType_DCDRIVE", gConnectionDB, 2, 3, -1)
+               .Open("SELECT * FROM BatteryType_DCDRIVE", cnDB, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic, -1)
             Else
-               .Open("SELECT * FROM BatteryType_ACDRIVE", gConnectionDB, 2, 3, -1)
+               .Open("SELECT * FROM BatteryType_ACDRIVE", cnDB, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic, -1)
             End If
 
             cbBatteryType.Items.Clear()
@@ -193,9 +192,9 @@ Public Class dlgConnect
                   ' A row whose value cannot be read as a string is skipped, and MoveNext still
                   ' runs.
                   Try
-                     gsBatType = .Fields("BatteryType").Value
-                     cbBatteryType.Items.Add(gsBatType)
-                     If gsBatType = gsBatteryType Then
+                     sBatType = .Fields("BatteryType").Value
+                     cbBatteryType.Items.Add(sBatType)
+                     If sBatType = gsBatteryType Then
                         bBatTypeExist = True
                      End If
                   Catch ex As Exception
@@ -209,7 +208,7 @@ Public Class dlgConnect
          '================================
          '   Close Database Connection
          '================================
-         With gConnectionDB
+         With cnDB
             .Close()
          End With
 

@@ -76,9 +76,9 @@ Public Class dlgGraphSettings
         ' format.
         For i = 0 To 7
             If gbntgBV_Yaxis(i) = True Then
-                lbBVYaxisReqd.Items.Add("BV" & CInt(i + 1))
+                lbBVYaxisReqd.Items.Add("BV" & (i + 1))
             Else
-                lbBVYaxisAll.Items.Add("BV" & CInt(i + 1))
+                lbBVYaxisAll.Items.Add("BV" & (i + 1))
             End If
 
         Next
@@ -242,7 +242,7 @@ Public Class dlgGraphSettings
     ''' </summary>
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         Dim i As Integer
-        Dim j, m, n As Integer
+        Dim j As Integer
         Dim blnFound As Boolean
 
         If rbBVManual.Checked = True Then
@@ -361,7 +361,7 @@ Public Class dlgGraphSettings
         For i = 0 To 7
             blnFound = False
             For j = 0 To lbBVYaxisReqd.Items.Count - 1
-                If "BV" & CInt(i + 1) = lbBVYaxisReqd.Items.Item(j).ToString Then blnFound = True
+                If "BV" & (i + 1) = lbBVYaxisReqd.Items.Item(j).ToString Then blnFound = True
             Next
             If blnFound = True Then
                 gbntgBV_Yaxis(i) = True

@@ -64,18 +64,18 @@ Public Class dlgOptions
 
       Try
 
-         Dim gConnectionDB As New ADODB.Connection
-         Dim gRecordsetDB As New ADODB.Recordset
+         Dim cnDB As New ADODB.Connection
+         Dim rsDB As New ADODB.Recordset
 
-         With gConnectionDB
+         With cnDB
             .ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Persist Security Info=False;User ID=Admin;Data Source=" & Application.StartupPath & "\Settings.mdb;Mode=Share Deny None;Extended Properties=';COUNTRY=0;CP=1252;LANGID=0x0409';Locale Identifier=1033;Jet OLEDB:System database='';Jet OLEDB:Registry Path='';Jet OLEDB:Database Password='DB_PASSWORD_PLACEHOLDER';Jet OLEDB:Global Partial Bulk Ops=2"
             .Open()
          End With
 
          ' The first row of Settings, the one Database_Load reads, is overwritten.
-         With gRecordsetDB
-            .CursorLocation = 3
-            .Open("SELECT * FROM Settings", gConnectionDB, 2, 3, -1)
+         With rsDB
+            .CursorLocation = ADODB.CursorLocationEnum.adUseClient
+            .Open("SELECT * FROM Settings", cnDB, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic, -1)
             .Fields("eoclimit").Value = gseoclimit
             .Fields("eodlimit").Value = gseodlimit
             .Fields("UnitforDistance").Value = gsUnitforDistance
@@ -84,10 +84,10 @@ Public Class dlgOptions
             .Update()
             .Close()
          End With
-         gConnectionDB.Close()
+         cnDB.Close()
 
-      Catch ERR As Exception
-         MsgBox(ERR.Message)
+      Catch ex As Exception
+         MsgBox(ex.Message)
       End Try
 
    End Sub

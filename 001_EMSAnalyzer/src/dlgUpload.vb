@@ -405,7 +405,7 @@ Public Class dlgUpload
     ''' Handles the Clear All button. After the password check, it deletes every record in the
     ''' current mode's table, not just the rows shown.
     ''' </summary>
-    Private Sub btnClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClearAll.Click
+    Private Sub btnClearAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClearAll.Click
         Dim objConnection As ADODB.Connection
 
         Try
