@@ -184,7 +184,6 @@ Partial Public Class frmMain
 
 
     Public Sub Monitor_Faults_spEmsConnected(ByVal sFaultCode As String)
-        Dim bFault(7) As Boolean
         Dim i, j, k As Integer
 
         ' The list is rebuilt only when the code changes, because the title and gsFaultCodeLast

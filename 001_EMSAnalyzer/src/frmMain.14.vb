@@ -38,7 +38,7 @@ Partial Public Class frmMain
         Catch
         End Try
         Dim lbOpen_File As Boolean = False
-        Dim lbNewCar As Boolean = False
+        Dim lbFile_Reused As Boolean = False
         If rs.RecordCount > 0 Then
             rs.MoveFirst()
             ' On Exit For the recordset stays on the matching row, and every field read and Update
@@ -58,7 +58,7 @@ Partial Public Class frmMain
             If gsState = "DRIVEIDLE" Or gsState = "CHARGEIDLE" Then
                 Try
                     ' VB's And does not short-circuit, so every part is evaluated. Any exception
-                    ' here is swallowed and leaves lbNewCar False, which falls through to creating
+                    ' here is swallowed and leaves lbFile_Reused False, which falls through to creating
                     ' a new file. The double GetParentPath means a stored file under a different
                     ' download drive or folder is not reused.
                     If rs.Fields("CarType").Value = gsCarType And rs.Fields("BatteryType").Value = gsBatteryType And rs.Fields("EMSVer").Value = CStr(gsngEMSVer) _
@@ -78,12 +78,12 @@ Partial Public Class frmMain
                         End If
                         ' True here means the stored file was reused, so the new-file block below
                         ' is skipped.
-                        lbNewCar = True
+                        lbFile_Reused = True
                     End If
                 Catch
                 End Try
 
-                If Not lbNewCar Then
+                If Not lbFile_Reused Then
                     ' gsHDDforDownload is joined directly to "EMS Files", so it must already end
                     ' with a path separator.
                     If Not My.Computer.FileSystem.DirectoryExists(gsHDDforDownload & "EMS Files\" & gsCarNum) Then
@@ -128,12 +128,12 @@ Partial Public Class frmMain
                         Else
                             gswMonitor = New StreamWriter(gsDownload_Monitor_File, True)
                         End If
-                        lbNewCar = True
+                        lbFile_Reused = True
                     End If
                 Catch
                 End Try
 
-                If Not lbNewCar Then
+                If Not lbFile_Reused Then
                     If Not My.Computer.FileSystem.DirectoryExists(gsHDDforDownload & "EMS Files\" & gsCarNum) Then
                         My.Computer.FileSystem.CreateDirectory(gsHDDforDownload & "EMS Files\" & gsCarNum)
                     End If
@@ -168,12 +168,12 @@ Partial Public Class frmMain
                         Else
                             gswMonitor = New StreamWriter(gsDownload_Monitor_File, True)
                         End If
-                        lbNewCar = True
+                        lbFile_Reused = True
                     End If
                 Catch
                 End Try
 
-                If Not lbNewCar Then
+                If Not lbFile_Reused Then
                     If Not My.Computer.FileSystem.DirectoryExists(gsHDDforDownload & "EMS Files\" & gsCarNum) Then
                         My.Computer.FileSystem.CreateDirectory(gsHDDforDownload & "EMS Files\" & gsCarNum)
                     End If
@@ -208,12 +208,12 @@ Partial Public Class frmMain
                         Else
                             gswMonitor = New StreamWriter(gsDownload_Monitor_File, True)
                         End If
-                        lbNewCar = True
+                        lbFile_Reused = True
                     End If
                 Catch
                 End Try
 
-                If Not lbNewCar Then
+                If Not lbFile_Reused Then
                     If Not My.Computer.FileSystem.DirectoryExists(gsHDDforDownload & "EMS Files\" & gsCarNum) Then
                         My.Computer.FileSystem.CreateDirectory(gsHDDforDownload & "EMS Files\" & gsCarNum)
                     End If

@@ -30,7 +30,7 @@ Partial Public Class frmMain
         ' CheckSum (3 bytes)                                             16
 
         Dim i As Integer
-        Dim strCount, strCheckSum As String
+        Dim strField, strCheckSum As String
         Dim strCarNum As String
         Dim v As Integer
 
@@ -81,38 +81,38 @@ Partial Public Class frmMain
         ''''''''''''''''''''''''''''
         ' EMS Version - multiply by 100
         ''''''''''''''''''''''''''''
-        strCount = gsngEMSVer * 100
+        strField = gsngEMSVer * 100
         ' The version is scaled by 100 and zero-padded to five digits, so 1.84 becomes 184 and
         ' then "00184".
-        While Len(strCount) < 5
-            strCount = "0" & strCount
+        While Len(strField) < 5
+            strField = "0" & strField
         End While
-        For i = 1 To Len(strCount)
-            Monitor_Download_Header = Monitor_Download_Header & Chr(Asc(Mid$(strCount, i, 1)) + 127)
+        For i = 1 To Len(strField)
+            Monitor_Download_Header = Monitor_Download_Header & Chr(Asc(Mid$(strField, i, 1)) + 127)
         Next
 
         ''''''''''''''''''''''''''''
         ' EOS limit
         ''''''''''''''''''''''''''''
-        strCount = gseoclimit
+        strField = gseoclimit
         ' The value is zero-padded to three digits, so "56" becomes "056". Longer values are left
         ' as they are.
-        While Len(strCount) < 3
-            strCount = "0" & strCount
+        While Len(strField) < 3
+            strField = "0" & strField
         End While
-        For i = 1 To Len(strCount)
-            Monitor_Download_Header = Monitor_Download_Header & Chr(Asc(Mid$(strCount, i, 1)) + 127)
+        For i = 1 To Len(strField)
+            Monitor_Download_Header = Monitor_Download_Header & Chr(Asc(Mid$(strField, i, 1)) + 127)
         Next
 
         ''''''''''''''''''''''''''''
         ' EOD limit
         ''''''''''''''''''''''''''''
-        strCount = gseodlimit
-        While Len(strCount) < 3
-            strCount = "0" & strCount
+        strField = gseodlimit
+        While Len(strField) < 3
+            strField = "0" & strField
         End While
-        For i = 1 To Len(strCount)
-            Monitor_Download_Header = Monitor_Download_Header & Chr(Asc(Mid$(strCount, i, 1)) + 127)
+        For i = 1 To Len(strField)
+            Monitor_Download_Header = Monitor_Download_Header & Chr(Asc(Mid$(strField, i, 1)) + 127)
         Next
 
         ''''''''''''''''''''''''''''
@@ -131,9 +131,9 @@ Partial Public Class frmMain
         gsOdometerReading = "0000000000"
         ' The odometer is forced to ten zeros just above, so this field is always ten bytes of
         ' 175, and the global reading is overwritten for any later reader.
-        strCount = gsOdometerReading
-        For i = 1 To Len(strCount)
-            Monitor_Download_Header = Monitor_Download_Header & Chr(Asc(Mid$(strCount, i, 1)) + 127)
+        strField = gsOdometerReading
+        For i = 1 To Len(strField)
+            Monitor_Download_Header = Monitor_Download_Header & Chr(Asc(Mid$(strField, i, 1)) + 127)
         Next
 
         ''''''''''''''''''''''''''''
@@ -142,9 +142,9 @@ Partial Public Class frmMain
         gsEngineerTechnician = "                    "
         ' The notes are always 20 spaces, sent as 20 bytes of 159. The checksum reads
         ' gsEngineerTechnician, so this assignment must stay ahead of it.
-        strCount = gsEngineerTechnician
-        For i = 1 To Len(strCount)
-            Monitor_Download_Header = Monitor_Download_Header & Chr(Asc(Mid$(strCount, i, 1)) + 127)
+        strField = gsEngineerTechnician
+        For i = 1 To Len(strField)
+            Monitor_Download_Header = Monitor_Download_Header & Chr(Asc(Mid$(strField, i, 1)) + 127)
         Next
 
         ''''''''''''''''''''''''''''''''''''''''''''
@@ -168,14 +168,14 @@ Partial Public Class frmMain
         ''''''''''''''''''''''''''''''''''''''''''''
         ' Valid Number
         ''''''''''''''''''''''''''''''''''''''''''''
-        strCount = gsParam(2)
+        strField = gsParam(2)
         ' The valid number is taken from gsParam(2) and zero-padded to five digits before
         ' shifting.
-        While Len(strCount) < 5
-            strCount = "0" & strCount
+        While Len(strField) < 5
+            strField = "0" & strField
         End While
-        For i = 1 To Len(strCount)
-            Monitor_Download_Header = Monitor_Download_Header & Chr(Asc(Mid$(strCount, i, 1)) + 127)
+        For i = 1 To Len(strField)
+            Monitor_Download_Header = Monitor_Download_Header & Chr(Asc(Mid$(strField, i, 1)) + 127)
         Next
 
         ''''''''''''''''''''''''''''

@@ -14,9 +14,9 @@ Partial Public Class frmMain
     ''' failed call leaves it as it was.
     ''' </summary>
     Function Calibration_Validate() As Boolean
-        Dim staCmd As String
+        Dim sCommand As String
         Dim lLoopCnt As Integer
-        Dim sCRCValue As String
+        Dim sCheckSum As String
         Try
 
             ' Only an exactly empty string gets this message; a box holding only spaces fails the
@@ -37,9 +37,9 @@ Partial Public Class frmMain
                 Calibration_Validate = False
                 Exit Function
             End If
-            ' Each entry that passes is appended at once, so staCmd holds only the passed fields
+            ' Each entry that passes is appended at once, so sCommand holds only the passed fields
             ' until all seventeen are done.
-            staCmd = Calibration_Complete(tbCalib1.Text)
+            sCommand = Calibration_Complete(tbCalib1.Text)
             If tbCalib2.Text = "" Then
                 MsgBox("Value should not be empty")
                 tbCalib2.Focus()
@@ -56,7 +56,7 @@ Partial Public Class frmMain
                 Calibration_Validate = False
                 Exit Function
             End If
-            staCmd = staCmd & Calibration_Complete(tbCalib2.Text)
+            sCommand = sCommand & Calibration_Complete(tbCalib2.Text)
             If tbCalib3.Text = "" Then
                 MsgBox("Value should not be empty")
                 tbCalib3.Focus()
@@ -73,7 +73,7 @@ Partial Public Class frmMain
                 Calibration_Validate = False
                 Exit Function
             End If
-            staCmd = staCmd & Calibration_Complete(tbCalib3.Text)
+            sCommand = sCommand & Calibration_Complete(tbCalib3.Text)
             If tbCalib4.Text = "" Then
                 MsgBox("Value should not be empty")
                 tbCalib4.Focus()
@@ -90,7 +90,7 @@ Partial Public Class frmMain
                 Calibration_Validate = False
                 Exit Function
             End If
-            staCmd = staCmd & Calibration_Complete(tbCalib4.Text)
+            sCommand = sCommand & Calibration_Complete(tbCalib4.Text)
             If tbCalib5.Text = "" Then
                 MsgBox("Value should not be empty")
                 tbCalib5.Focus()
@@ -107,7 +107,7 @@ Partial Public Class frmMain
                 Calibration_Validate = False
                 Exit Function
             End If
-            staCmd = staCmd & Calibration_Complete(tbCalib5.Text)
+            sCommand = sCommand & Calibration_Complete(tbCalib5.Text)
             If tbCalib6.Text = "" Then
                 MsgBox("Value should not be empty")
                 tbCalib6.Focus()
@@ -124,7 +124,7 @@ Partial Public Class frmMain
                 Calibration_Validate = False
                 Exit Function
             End If
-            staCmd = staCmd & Calibration_Complete(tbCalib6.Text)
+            sCommand = sCommand & Calibration_Complete(tbCalib6.Text)
             If tbCalib7.Text = "" Then
                 MsgBox("Value should not be empty")
                 tbCalib7.Focus()
@@ -141,7 +141,7 @@ Partial Public Class frmMain
                 Calibration_Validate = False
                 Exit Function
             End If
-            staCmd = staCmd & Calibration_Complete(tbCalib7.Text)
+            sCommand = sCommand & Calibration_Complete(tbCalib7.Text)
             If tbCalib8.Text = "" Then
                 MsgBox("Value should not be empty")
                 tbCalib8.Focus()
@@ -158,7 +158,7 @@ Partial Public Class frmMain
                 Calibration_Validate = False
                 Exit Function
             End If
-            staCmd = staCmd & Calibration_Complete(tbCalib8.Text)
+            sCommand = sCommand & Calibration_Complete(tbCalib8.Text)
             If tbCalib9.Text = "" Then
                 MsgBox("Value should not be empty")
                 tbCalib9.Focus()
@@ -175,7 +175,7 @@ Partial Public Class frmMain
                 Calibration_Validate = False
                 Exit Function
             End If
-            staCmd = staCmd & Calibration_Complete(tbCalib9.Text)
+            sCommand = sCommand & Calibration_Complete(tbCalib9.Text)
             If tbCalib10.Text = "" Then
                 MsgBox("Value should not be empty")
                 tbCalib10.Focus()
@@ -192,7 +192,7 @@ Partial Public Class frmMain
                 Calibration_Validate = False
                 Exit Function
             End If
-            staCmd = staCmd & Calibration_Complete(tbCalib10.Text)
+            sCommand = sCommand & Calibration_Complete(tbCalib10.Text)
             If tbCalib11.Text = "" Then
                 MsgBox("Value should not be empty")
                 tbCalib11.Focus()
@@ -209,7 +209,7 @@ Partial Public Class frmMain
                 Calibration_Validate = False
                 Exit Function
             End If
-            staCmd = staCmd & Calibration_Complete(tbCalib11.Text)
+            sCommand = sCommand & Calibration_Complete(tbCalib11.Text)
             If tbCalib12.Text = "" Then
                 MsgBox("Value should not be empty")
                 tbCalib12.Focus()
@@ -226,7 +226,7 @@ Partial Public Class frmMain
                 Calibration_Validate = False
                 Exit Function
             End If
-            staCmd = staCmd & Calibration_Complete(tbCalib12.Text)
+            sCommand = sCommand & Calibration_Complete(tbCalib12.Text)
             If tbCalib13.Text = "" Then
                 MsgBox("Value should not be empty")
                 tbCalib13.Focus()
@@ -243,7 +243,7 @@ Partial Public Class frmMain
                 Calibration_Validate = False
                 Exit Function
             End If
-            staCmd = staCmd & Calibration_Complete(tbCalib13.Text)
+            sCommand = sCommand & Calibration_Complete(tbCalib13.Text)
             If tbCalib14.Text = "" Then
                 MsgBox("Value should not be empty")
                 tbCalib14.Focus()
@@ -260,7 +260,7 @@ Partial Public Class frmMain
                 Calibration_Validate = False
                 Exit Function
             End If
-            staCmd = staCmd & Calibration_Complete(tbCalib14.Text)
+            sCommand = sCommand & Calibration_Complete(tbCalib14.Text)
             If tbCalib15.Text = "" Then
                 MsgBox("Value should not be empty")
                 tbCalib15.Focus()
@@ -277,7 +277,7 @@ Partial Public Class frmMain
                 Calibration_Validate = False
                 Exit Function
             End If
-            staCmd = staCmd & Calibration_Complete(tbCalib15.Text)
+            sCommand = sCommand & Calibration_Complete(tbCalib15.Text)
             If tbCalib16.Text = "" Then
                 MsgBox("Value should not be empty")
                 tbCalib16.Focus()
@@ -294,7 +294,7 @@ Partial Public Class frmMain
                 Calibration_Validate = False
                 Exit Function
             End If
-            staCmd = staCmd & Calibration_Complete(tbCalib16.Text)
+            sCommand = sCommand & Calibration_Complete(tbCalib16.Text)
             If tbCalib17.Text = "" Then
                 MsgBox("Value should not be empty")
                 tbCalib17.Focus()
@@ -311,29 +311,29 @@ Partial Public Class frmMain
                 Calibration_Validate = False
                 Exit Function
             End If
-            staCmd = staCmd & Calibration_Complete(tbCalib17.Text)
+            sCommand = sCommand & Calibration_Complete(tbCalib17.Text)
 
             ' The prefix goes on before the checksum, so the checksum covers it. With seventeen
             ' entries of up to five characters, the command is 4 + 17 * 6 = 106 characters before
             ' the checksum.
-            staCmd = "$WRP" & staCmd
+            sCommand = "$WRP" & sCommand
             ' Seeding with the code of "$" and starting the loop at position 2 gives the XOR of
             ' every character, including the first. For "$WRP" alone: 36 Xor 87 Xor 82 Xor 80 =
             ' 113.
-            sCRCValue = Asc("$")
-            For lLoopCnt = 2 To Len(staCmd)
+            sCheckSum = Asc("$")
+            For lLoopCnt = 2 To Len(sCommand)
                 ' The running value is kept as decimal text and converted back each pass, so the
                 ' checksum that is sent is the decimal form, not a hex or binary byte.
-                sCRCValue = CStr(CLng(sCRCValue) Xor Asc(Mid(staCmd, lLoopCnt, 1)))
+                sCheckSum = CStr(CLng(sCheckSum) Xor Asc(Mid(sCommand, lLoopCnt, 1)))
             Next
             ' For ASCII text the XOR stays below 128, so padding to three digits gives a fixed
             ' width. For example, 7 becomes "007" and 113 stays "113".
-            Do While sCRCValue.Length < 3
-                sCRCValue = "0" & sCRCValue
+            Do While sCheckSum.Length < 3
+                sCheckSum = "0" & sCheckSum
             Loop
             ' The checksum goes after the command as three decimal digits, with no separator after
             ' the last field's colon.
-            gsCommand = staCmd & sCRCValue
+            gsCommand = sCommand & sCheckSum
             Return True
         Catch ex As Exception
             ' Any exception, such as CInt overflow, makes the call fail with its message, and

@@ -10,7 +10,7 @@ Partial Public Class frmMain
         Dim liChkSum As Integer
         Dim lsEOCLimit As String
         Dim lsEODLimit As String
-        Dim lsMaxIntTemp As String
+        Dim lsCycle As String
         Dim i As Integer
         Dim lsParam As String
 
@@ -98,13 +98,13 @@ Partial Public Class frmMain
 
         lsRecord = lsRecord & Chr(&HA7)
 
-        lsMaxIntTemp = gsParam(2)
-        While Len(lsMaxIntTemp) < 5
-            lsMaxIntTemp = "0" & lsMaxIntTemp
+        lsCycle = gsParam(2)
+        While Len(lsCycle) < 5
+            lsCycle = "0" & lsCycle
         End While
 
-        For i = 1 To Len(lsMaxIntTemp)
-            lsRecord = lsRecord & Chr(Asc(Mid(lsMaxIntTemp, i, 1)) + 127)
+        For i = 1 To Len(lsCycle)
+            lsRecord = lsRecord & Chr(Asc(Mid(lsCycle, i, 1)) + 127)
         Next i
 
         ' Day, month and two-digit year each take one shifted byte. For example, year 2024 gives

@@ -23,11 +23,11 @@ Partial Public Class frmMain
         Dim sYear_Analysis As String
         Dim sMonth_Analysis As String
         Dim sDay_Analysis As String
-        Dim sTime_Analysis As String
+        Dim sChkSum_Analysis As String
         Dim iIndx As Integer
         Dim iIncIndx As Integer
         Dim iChkSum As Integer
-        Dim StrFileStream As StreamReader
+        Dim srFile As StreamReader
         Dim s As String
 
 
@@ -41,18 +41,18 @@ Partial Public Class frmMain
         sOdoDist_Analysis = ""
         sDataType_Analysis = ""
         sCycle_Analysis = ""
-        sTime_Analysis = ""
+        sChkSum_Analysis = ""
         sDate_Analysis = ""
         sRDTVer_Analysis = ""
         sUsername_Analysis = ""
 
         Try
-            StrFileStream = New StreamReader(sFile_Analysis)
+            srFile = New StreamReader(sFile_Analysis)
             ' Only the first line is read. The reader is closed at once, so the file is not held
             ' open when its path goes to the macro. A file with no lines leaves s as Nothing, and
             ' the Catch handles the result.
-            s = StrFileStream.ReadLine
-            StrFileStream.Close()
+            s = srFile.ReadLine
+            srFile.Close()
 
             If s.Length > 0 Then
                 If Mid(s, 1, 8) = "ZALBETOR" Then
@@ -189,11 +189,11 @@ Partial Public Class frmMain
                     sDate_Analysis = sMonth_Analysis & "/" & sDay_Analysis & "/" & sYear_Analysis
 
                     ' The last three header characters hold the expected checksum as decimal
-                    ' digits, for example "042" for 42, although the variable is named for time.
+                    ' digits, for example "042" for 42.
                     For iIncIndx = 0 To 2
-                        sTime_Analysis = sTime_Analysis & Chr(Asc(Mid(s, iIndx + iIncIndx, 1)) - 127)
+                        sChkSum_Analysis = sChkSum_Analysis & Chr(Asc(Mid(s, iIndx + iIncIndx, 1)) - 127)
                     Next iIncIndx
-                    sTime_Analysis = CInt(sTime_Analysis)
+                    sChkSum_Analysis = CInt(sChkSum_Analysis)
                     iIndx = iIndx + 3
 
                     'Check sum calculation NEW
@@ -220,7 +220,7 @@ Partial Public Class frmMain
 
                     ' Only a header whose checksum matches goes on to the macro. A mismatch
                     ' re-enables the Analysis menu items, clears the status text and stops.
-                    If iChkSum = CInt(sTime_Analysis) Then
+                    If iChkSum = CInt(sChkSum_Analysis) Then
                         Analysis_Excel(sFile_Analysis, sRDTVer_Analysis, sCarNum_Analysis, sCarType_Analysis, sBattery_Analysis, sEMSSWVer_Analysis, sSocEocTheoCap_Analysis, sSocEodTheoCap_Analysis, sUOD_Analysis, sOdoDist_Analysis, sUsername_Analysis, sDataType_Analysis, sCycle_Analysis, sDate_Analysis)
                     Else
                         BeginInvoke(New DelegateForEnableOrDisableToolStripItem(AddressOf DelegateFunctionForEnableOrDisableToolStripItem), New Object() {msMain_Tools_Analysis, True})
@@ -362,7 +362,7 @@ Partial Public Class frmMain
     Sub Monitor_Faults_Descriptions()
         Dim bFlag As Boolean
         Dim iIncIndx As Integer
-        Dim length As Integer
+        Dim iPos As Integer
         Dim sPrevChar As String = ""
 
         bFlag = False
@@ -377,46 +377,46 @@ Partial Public Class frmMain
                     ' but any text already appended stays.
                     Try
                         If gsFaultSelected = gsExcelFaults(iIncIndx) Then                    'Compare strings
-                            For length = 1 To Len(gsExcelCauses(iIncIndx))
+                            For iPos = 1 To Len(gsExcelCauses(iIncIndx))
                                 ' Control characters are dropped, runs of spaces collapse to one,
                                 ' and "$" becomes a blank line. A space right after "$" is dropped
                                 ' as well, so "A$ B  C" becomes "A", a blank line, then "B C".
-                                If Asc(Mid(gsExcelCauses(iIncIndx), length, 1)) >= 32 Then
-                                    If (sPrevChar = " " And Mid(gsExcelCauses(iIncIndx), length, 1) = " ") Then
+                                If Asc(Mid(gsExcelCauses(iIncIndx), iPos, 1)) >= 32 Then
+                                    If (sPrevChar = " " And Mid(gsExcelCauses(iIncIndx), iPos, 1) = " ") Then
                                         'do nothing
-                                    ElseIf Mid(gsExcelCauses(iIncIndx), length, 1) = "$" Then
+                                    ElseIf Mid(gsExcelCauses(iIncIndx), iPos, 1) = "$" Then
                                         gsFaultCauses = gsFaultCauses & vbNewLine & vbNewLine
                                     Else
-                                        gsFaultCauses = gsFaultCauses & Mid(gsExcelCauses(iIncIndx), length, 1)
+                                        gsFaultCauses = gsFaultCauses & Mid(gsExcelCauses(iIncIndx), iPos, 1)
                                     End If
-                                    If Mid(gsExcelCauses(iIncIndx), length, 1) = "$" Then
+                                    If Mid(gsExcelCauses(iIncIndx), iPos, 1) = "$" Then
                                         sPrevChar = " "
                                     Else
-                                        sPrevChar = Mid(gsExcelCauses(iIncIndx), length, 1)
+                                        sPrevChar = Mid(gsExcelCauses(iIncIndx), iPos, 1)
                                     End If
                                 End If
-                            Next length
+                            Next iPos
 
                             ' Resetting here stops a trailing space in the causes from swallowing
                             ' a leading space in the actions.
                             sPrevChar = ""
 
-                            For length = 1 To Len(gsExcelActions(iIncIndx))
-                                If Asc(Mid(gsExcelActions(iIncIndx), length, 1)) >= 32 Then
-                                    If (sPrevChar = " " And Mid(gsExcelActions(iIncIndx), length, 1) = " ") Then
+                            For iPos = 1 To Len(gsExcelActions(iIncIndx))
+                                If Asc(Mid(gsExcelActions(iIncIndx), iPos, 1)) >= 32 Then
+                                    If (sPrevChar = " " And Mid(gsExcelActions(iIncIndx), iPos, 1) = " ") Then
                                         'do nothing
-                                    ElseIf Mid(gsExcelActions(iIncIndx), length, 1) = "$" Then
+                                    ElseIf Mid(gsExcelActions(iIncIndx), iPos, 1) = "$" Then
                                         gsFaultActions = gsFaultActions & vbNewLine & vbNewLine
                                     Else
-                                        gsFaultActions = gsFaultActions & Mid(gsExcelActions(iIncIndx), length, 1)
+                                        gsFaultActions = gsFaultActions & Mid(gsExcelActions(iIncIndx), iPos, 1)
                                     End If
-                                    If Mid(gsExcelActions(iIncIndx), length, 1) = "$" Then
+                                    If Mid(gsExcelActions(iIncIndx), iPos, 1) = "$" Then
                                         sPrevChar = " "
                                     Else
-                                        sPrevChar = Mid(gsExcelActions(iIncIndx), length, 1)
+                                        sPrevChar = Mid(gsExcelActions(iIncIndx), iPos, 1)
                                     End If
                                 End If
-                            Next length
+                            Next iPos
                             bFlag = True
                         End If
                     Catch exc As Exception

@@ -188,10 +188,8 @@ Partial Public Class frmMain
         Calibration_Database_Update()
     End Sub
     Private Sub bgwSumErrAnalysis_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bgwSumErrAnalysis.DoWork
-        Dim iReply As MsgBoxResult
-        iReply = MsgBox("Do you want to analyze?", MsgBoxStyle.YesNo)
 
-        If iReply = MsgBoxResult.Yes Then
+        If MsgBox("Do you want to analyze?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
             ' bgwAnalysis takes no argument, so the file to analyze is handed over through
             ' gsFile_Analysis.
             gsFile_Analysis = gsDownload_SummaryError_File

@@ -65,7 +65,7 @@ Partial Public Class frmMain
         Dim lsFile_Warranty As String = Application.StartupPath + "\Warranty.xls"
         ' Gives day, then month, then a four-digit year. Format takes the date separator from the
         ' current culture, so it may not be a slash.
-        Dim lsAnalysis_Date As String = Microsoft.VisualBasic.Format(CDate(System.DateTime.Now), "dd/MM/yyyy")
+        Dim lsAnalysis_Date As String = Microsoft.VisualBasic.Format(System.DateTime.Now, "dd/MM/yyyy")
 
         lsStatus_An = "Analyzing"
         lsStatusDisplay_An = lsStatus_An
@@ -83,28 +83,28 @@ Partial Public Class frmMain
         giExcelObjCount += 1
         excelApp(giExcelObjCount) = CType(CreateObject("Excel.Application", ""), Excel.Application)
         ' Workbooks that the macro creates in this instance start with a single sheet.
-        CType(excelApp(giExcelObjCount).Application, Excel._Application).SheetsInNewWorkbook = 1
+        excelApp(giExcelObjCount).Application.SheetsInNewWorkbook = 1
 
-        CType(excelApp(giExcelObjCount), Excel._Application).Visible = False
+        excelApp(giExcelObjCount).Visible = False
 
         ' With the instance hidden and alerts off, no Excel prompt can wait for input that nobody
         ' sees.
-        CType(excelApp(giExcelObjCount), Excel._Application).DisplayAlerts = False
+        excelApp(giExcelObjCount).DisplayAlerts = False
 
-        CType(excelApp(giExcelObjCount), Excel._Application).Workbooks.Open(Application.StartupPath + "\EMS Macro.xla")
+        excelApp(giExcelObjCount).Workbooks.Open(Application.StartupPath + "\EMS Macro.xla")
 
         Dim bStatus As Boolean
 
         ' The arguments are positional and must match the macro's parameter order. Its return
         ' value must convert to Boolean.
-        bStatus = CBool(CType(excelApp(giExcelObjCount), Excel._Application).Run( _
+        bStatus = CBool(excelApp(giExcelObjCount).Run( _
                         "ModAnalysis.RDT_EMS_Battery_Warranty", gsSerialNumber, gsWarranty_SummaryMaster, _
                         gsWarranty_ErrorMaster, lsFile_Warranty, _
                         gsWarranty_CarNum, gsWarranty_CarType, gsWarranty_BatteryType, _
                         gsWarranty_EMSVer, lsAnalysis_Date))
 
         ' This name must match the file opened above.
-        CType(excelApp(giExcelObjCount), Excel._Application).Workbooks("EMS Macro.xla").Close()
+        excelApp(giExcelObjCount).Workbooks("EMS Macro.xla").Close()
 
         ' The timer is stopped before the label is cleared. The calls are posted in order, so no
         ' later tick writes dots back.
@@ -128,7 +128,7 @@ Partial Public Class frmMain
             Me.BeginInvoke(New DelegateForEnableOrDisableToolStripItem(AddressOf DelegateFunctionForEnableOrDisableToolStripItem), _
                        New Object() {tsMain_Analysis, True})
 
-            CType(excelApp(giExcelObjCount), Excel._Application).Visible = True
+            excelApp(giExcelObjCount).Visible = True
             MsgBox("Analysis Succeeded")
         Else
             Me.BeginInvoke(New DelegateForEnableOrDisableToolStripItem(AddressOf DelegateFunctionForEnableOrDisableToolStripItem), _
@@ -137,7 +137,7 @@ Partial Public Class frmMain
             Me.BeginInvoke(New DelegateForEnableOrDisableToolStripItem(AddressOf DelegateFunctionForEnableOrDisableToolStripItem), _
                        New Object() {tsMain_Analysis, True})
 
-            CType(excelApp(giExcelObjCount), Excel._Application).Quit()
+            excelApp(giExcelObjCount).Quit()
             MsgBox("Analysis Failed - Module Exception Error")
         End If
 
