@@ -100,10 +100,10 @@ Public Class dlgBatteryWarranty
             End If
 
             Dim sBatteryName As String
-            Dim sTemp, sBatteryVer As String
+            Dim sTemp, sEMSVerInDB As String
 
             sTemp = ""
-            sBatteryVer = ""
+            sEMSVerInDB = ""
             cbEMSSWVer.Items.Clear()
 
             If rsDB.RecordCount > 0 Then
@@ -114,17 +114,17 @@ Public Class dlgBatteryWarranty
                         sBatteryName = rsDB.Fields("BatteryType").Value
 
                         If sBatteryName = cbBatteryType.Text Then
-                            sBatteryVer = rsDB.Fields("EMSSWVer").Value
+                            sEMSVerInDB = rsDB.Fields("EMSSWVer").Value
 
                             ' EMSSWVer is a list of versions, each ending in a colon. For example,
                             ' "A:B:" gives "A" and "B", and text after the last colon is not
                             ' added.
-                            For j = 1 To sBatteryVer.Length
-                                If Mid(sBatteryVer, j, 1) = ":" Then
+                            For j = 1 To sEMSVerInDB.Length
+                                If Mid(sEMSVerInDB, j, 1) = ":" Then
                                     cbEMSSWVer.Items.Add(sTemp)
                                     sTemp = ""
                                 Else
-                                    sTemp = sTemp & Mid(sBatteryVer, j, 1)
+                                    sTemp = sTemp & Mid(sEMSVerInDB, j, 1)
                                 End If
                             Next
 
