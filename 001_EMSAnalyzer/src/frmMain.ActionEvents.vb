@@ -222,7 +222,7 @@ Partial Public Class frmMain
     Private Sub msMain_File_Disconnect_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles msMain_File_Disconnect.Click
         Disconnect()
     End Sub
-    Private Sub tsMain_sconnect_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsMain_Disconnect.Click
+    Private Sub tsMain_Disconnect_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsMain_Disconnect.Click
         Disconnect()
     End Sub
     Private Sub msMain_File_Exit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles msMain_File_Exit.Click
